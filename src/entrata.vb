@@ -118,35 +118,13 @@ Module entrata
         ' start-up.
         inizializza()
 
-        ' Every value from -7 to 60 has a case except -4. There is no Case Else, so -4 or any
-        ' number outside that range runs inizializza, opens nothing and raises no error.
+        ' Only the menu (-1) and the units of this program have a case. There is no Case Else, so
+        ' any other number runs inizializza, opens nothing and raises no error.
         Select Case n_intervento
-            Case -7
-                int_schede.prep_int()
-            Case -6
-                int_istr.prep_int()
-            Case -5
-                int_codice.prep_int()
-            Case -3
-                RiepilogoVisualIntervention.prep_int()
-            Case -2
-                ObiettiviIntervention.prep_int()
             Case -1
                 InterventionMinusOne.prep_int()
-            Case 0
-                Intervention00.prep_int()
-            Case 1
-                Intervention01.prep_int()
-            Case 2
-                Intervention02.prep_int()
             Case 3
                 MultiplicationTutorial.prep_int()
-            Case 4
-                Intervention04.prep_int()
-            Case 5
-                Intervention05.prep_int()
-            Case 6
-                Intervention06.prep_int()
             Case 7
                 ExerciseRunner.prep_int()
             Case 8
@@ -157,14 +135,6 @@ Module entrata
                 ExerciseRunner3.prep_int()
             Case 11
                 ExerciseModule2.prep_int()
-            Case 12
-                Intervention12.prep_int()
-            Case 13
-                ExerciseScreen.prep_int()
-            Case 14
-                Intervention14.prep_int()
-            Case 15
-                Intervention15.prep_int()
             Case 16
                 ExerciseRunner4.prep_int()
             Case 17
@@ -175,86 +145,26 @@ Module entrata
                 Exercises.prep_int()
             Case 20
                 ExerciseModule3.prep_int()
-            Case 21
-                Intervention21.prep_int()
-            Case 22
-                IntegerExercises.prep_int()
-            Case 23
-                Intervention23.prep_int()
-            Case 24
-                Intervention24.prep_int()
             Case 25
                 FlowchartExercises.prep_int()
-            Case 26
-                ExerciseRunner7.prep_int()
             Case 27
                 ExerciseRunner8.prep_int()
-            Case 28
-                Intervention28.prep_int()
             Case 29
                 MeasureExercises.prep_int()
-            Case 30
-                Intervention30.prep_int()
             Case 31
                 ExerciseRunner9.prep_int()
-            Case 32
-                Intervention32.prep_int()
-            Case 33
-                Intervention33.prep_int()
-            Case 34
-                Intervention34.prep_int()
-            Case 35
-                Intervention35.prep_int()
             Case 36
                 ExerciseModule4.prep_int()
             Case 37
                 ExerciseRunner10.prep_int()
-            Case 38
-                Intervention38.prep_int()
             Case 39
                 Exercises2.prep_int()
-            Case 40
-                Intervention40.prep_int()
-            Case 41
-                Intervention41.prep_int()
-            Case 42
-                Intervention42.prep_int()
-            Case 43
-                Intervention43.prep_int()
-            Case 44
-                Intervention44.prep_int()
-            Case 45
-                Intervention45.prep_int()
-            Case 46
-                ExerciseController.prep_int()
-            Case 47
-                Intervention47.prep_int()
-            Case 48
-                Intervention48.prep_int()
             Case 49
                 BalanceExercises.prep_int()
-            Case 50
-                Intervention50.prep_int()
-            Case 51
-                Intervention51.prep_int()
-            Case 52
-                Intervention52.prep_int()
             Case 53
                 DistributiveExercises.prep_int()
-            Case 54
-                Intervention54.prep_int()
-            Case 55
-                Intervention55.prep_int()
             Case 56
                 ExerciseRunner11.prep_int()
-            Case 57
-                Intervention57.prep_int()
-            Case 58
-                Intervention58.prep_int()
-            Case 59
-                Intervention59.prep_int()
-            Case 60
-                Intervention60.prep_int()
 
         End Select
         Exit Sub
@@ -330,32 +240,10 @@ Module entrata
         ' comincia. Neither has a Case Else, so a number added to only one of them is silently
         ' ignored by the other.
         Select Case n_intervento
-            Case -7
-                int_schede.ritorno_int()
-            Case -6
-                int_istr.ritorno_int()
-            Case -5
-                int_codice.ritorno_int()
-            Case -3
-                RiepilogoVisualIntervention.ritorno_int()
-            Case -2
-                ObiettiviIntervention.ritorno_int()
             Case -1
                 InterventionMinusOne.ritorno_int()
-            Case 0
-                Intervention00.ritorno_int()
-            Case 1
-                Intervention01.ritorno_int()
-            Case 2
-                Intervention02.ritorno_int()
             Case 3
                 MultiplicationTutorial.ritorno_int()
-            Case 4
-                Intervention04.ritorno_int()
-            Case 5
-                Intervention05.ritorno_int()
-            Case 6
-                Intervention06.ritorno_int()
             Case 7
                 ExerciseRunner.ritorno_int()
             Case 8
@@ -366,14 +254,6 @@ Module entrata
                 ExerciseRunner3.ritorno_int()
             Case 11
                 ExerciseModule2.ritorno_int()
-            Case 12
-                Intervention12.ritorno_int()
-            Case 13
-                ExerciseScreen.ritorno_int()
-            Case 14
-                Intervention14.ritorno_int()
-            Case 15
-                Intervention15.ritorno_int()
             Case 16
                 ExerciseRunner4.ritorno_int()
             Case 17
@@ -384,86 +264,26 @@ Module entrata
                 Exercises.ritorno_int()
             Case 20
                 ExerciseModule3.ritorno_int()
-            Case 21
-                Intervention21.ritorno_int()
-            Case 22
-                IntegerExercises.ritorno_int()
-            Case 23
-                Intervention23.ritorno_int()
-            Case 24
-                Intervention24.ritorno_int()
             Case 25
                 FlowchartExercises.ritorno_int()
-            Case 26
-                ExerciseRunner7.ritorno_int()
             Case 27
                 ExerciseRunner8.ritorno_int()
-            Case 28
-                Intervention28.ritorno_int()
             Case 29
                 MeasureExercises.ritorno_int()
-            Case 30
-                Intervention30.ritorno_int()
             Case 31
                 ExerciseRunner9.ritorno_int()
-            Case 32
-                Intervention32.ritorno_int()
-            Case 33
-                Intervention33.ritorno_int()
-            Case 34
-                Intervention34.ritorno_int()
-            Case 35
-                Intervention35.ritorno_int()
             Case 36
                 ExerciseModule4.ritorno_int()
             Case 37
                 ExerciseRunner10.ritorno_int()
-            Case 38
-                Intervention38.ritorno_int()
             Case 39
                 Exercises2.ritorno_int()
-            Case 40
-                Intervention40.ritorno_int()
-            Case 41
-                Intervention41.ritorno_int()
-            Case 42
-                Intervention42.ritorno_int()
-            Case 43
-                Intervention43.ritorno_int()
-            Case 44
-                Intervention44.ritorno_int()
-            Case 45
-                Intervention45.ritorno_int()
-            Case 46
-                ExerciseController.ritorno_int()
-            Case 47
-                Intervention47.ritorno_int()
-            Case 48
-                Intervention48.ritorno_int()
             Case 49
                 BalanceExercises.ritorno_int()
-            Case 50
-                Intervention50.ritorno_int()
-            Case 51
-                Intervention51.ritorno_int()
-            Case 52
-                Intervention52.ritorno_int()
             Case 53
                 DistributiveExercises.ritorno_int()
-            Case 54
-                Intervention54.ritorno_int()
-            Case 55
-                Intervention55.ritorno_int()
             Case 56
                 ExerciseRunner11.ritorno_int()
-            Case 57
-                Intervention57.ritorno_int()
-            Case 58
-                Intervention58.ritorno_int()
-            Case 59
-                Intervention59.ritorno_int()
-            Case 60
-                Intervention60.ritorno_int()
 
         End Select
 

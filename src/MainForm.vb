@@ -1,0 +1,46 @@
+''' <summary>
+''' The program's one window: the instruction panel (cons) with its explanation beside it
+''' (spieg), the Continua button, the remaining-exercises counter (conta_es), the grid cursor
+''' (curs) and rit, which takes the pupil back to the menu.
+''' </summary>
+Public Class MainForm
+    Inherits Form
+
+    Friend WithEvents rit As New Button With {.Text = "Menu", .Visible = False}
+    Friend WithEvents continua As New Button With {.Text = "Continua", .Visible = False}
+    Friend conta_es As New Label With {.AutoSize = True}
+    Friend curs As New Label With {.BackColor = Color.Red, .Visible = False}
+    Friend messaggio As New Label With {.AutoSize = True, .ForeColor = Color.Red}
+    Friend cons As New Label With {.Visible = False}
+    Friend spieg As New Label With {.Visible = False, .BackColor = Color.LightYellow}
+
+    Public Sub New()
+        Text = "Esercizi di matematica - classe 3"
+        KeyPreview = True
+        Bounds = Screen.PrimaryScreen.Bounds
+        Controls.AddRange(New Control() {rit, continua, conta_es, curs, messaggio, cons, spieg})
+    End Sub
+
+    Protected Overrides Sub OnLoad(ByVal e As EventArgs)
+        MyBase.OnLoad(e)
+        partenza()
+    End Sub
+
+    ' Invio (Enter) and Continua run the check that the current step has armed.
+    Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+        MyBase.OnKeyDown(e)
+        If e.KeyCode = Keys.Enter Then
+            e.SuppressKeyPress = True
+            attiva.invio()
+        End If
+    End Sub
+
+    Private Sub continua_Click(ByVal sender As Object, ByVal e As EventArgs) Handles continua.Click
+        attiva.invio()
+    End Sub
+
+    Private Sub rit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles rit.Click
+        n_intervento = -1
+        comincia()
+    End Sub
+End Class

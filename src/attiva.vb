@@ -1,0 +1,116 @@
+''' <summary>
+''' The step engine: each att_* routine arms the check that Invio and Continua run; a right
+''' answer goes to the next step, a wrong one counts the mistake and asks the same step again.
+''' </summary>
+Module attiva
+    ' The check armed for the current step.
+    Friend controllo As Action
+    Friend errori, errori_esercizio As Integer
+
+    ''' <summary>Invio or Continua: runs the armed check.</summary>
+    Public Sub invio()
+        If controllo IsNot Nothing Then controllo()
+    End Sub
+
+    ''' <summary>Arms a check: when verifica holds the step is right, otherwise wrong.</summary>
+    Friend Sub arma(ByVal verifica As Func(Of Boolean))
+        controllo = Sub()
+                        If verifica() Then giusto() Else sbagliato()
+                    End Sub
+    End Sub
+
+    ''' <summary>The next step; after the last step of the exercise, its closing panel.</summary>
+    Friend Sub giusto()
+        controllo = Nothing
+        ne += 1
+        sotto_es = 1
+        If ne > eserc(esercx) Then
+            p_cons1("Bravo! L'esercizio è finito: premi 'Continua' per andare avanti.")
+            controllo = AddressOf prossimo_esercizio
+        Else
+            entrata.ritorno()
+        End If
+    End Sub
+
+    ''' <summary>A wrong answer: the mistake is counted and the same step is armed again.</summary>
+    Friend Sub sbagliato()
+        errore()
+        sotto_es += 1
+        entrata.ritorno()
+    End Sub
+
+    ''' <summary>The next exercise that has steps, or the menu after the last one.</summary>
+    Private Sub prossimo_esercizio()
+        controllo = Nothing
+        Do
+            esercx += 1
+        Loop While esercx <= ult_eserc AndAlso eserc(esercx) = 0
+        ne = 1
+        sotto_es = 1
+        If esercx > ult_eserc Then
+            n_intervento = -1
+            comincia()
+        Else
+            scarica_es()
+            entrata.ritorno()
+        End If
+    End Sub
+
+    ''' <summary>Nothing is expected: Invio goes on.</summary>
+    Public Sub att_niente()
+        arma(Function() True)
+    End Sub
+
+    ''' <summary>Tells the pupil of the mistake and counts it.</summary>
+    Public Sub errore()
+        errori += 1
+        errori_esercizio += 1
+        MainForm.messaggio.Text = "Sbagliato, riprova! Errori in questo esercizio: " & errori_esercizio
+    End Sub
+
+    ''' <summary>Ends the step as a right answer does.</summary>
+    Public Sub fine()
+        giusto()
+    End Sub
+
+    ''' <summary>Enters the step again at sub-step n; with flag, memorizza answers "inizio".</summary>
+    Public Sub p_inizio(ByVal n As Integer, ByVal flag As Boolean)
+        sotto_es = n
+        forza_inizio = flag
+        entrata.ritorno()
+    End Sub
+
+    Public Sub att_calc_vel(Optional ByVal secondi As Object = 0, Optional ByVal risposte As Object = 0)
+    End Sub
+
+    Public Sub att_operaz(Optional ByVal car As Object = Nothing, Optional ByVal colonne As Object = Nothing, Optional ByVal righe As Object = Nothing,
+                          Optional ByVal n_testi As Object = Nothing, Optional ByVal testi As Object = Nothing, Optional ByVal n_curs As Object = Nothing,
+                          Optional ByVal col1 As Object = Nothing, Optional ByVal col2 As Object = Nothing, Optional ByVal num As Object = Nothing)
+    End Sub
+
+    Public Sub att_operaz_2(Optional ByVal car As Object = Nothing, Optional ByVal colonne As Object = Nothing, Optional ByVal righe As Object = Nothing,
+                            Optional ByVal n_testi As Object = Nothing, Optional ByVal testi As Object = Nothing, Optional ByVal n_curs As Object = Nothing,
+                            Optional ByVal col1 As Object = Nothing, Optional ByVal col2 As Object = Nothing, Optional ByVal num As Object = Nothing)
+    End Sub
+
+    Public Sub att_spost_l1(ByVal etichette As Integer())
+    End Sub
+
+    Public Sub att_ass_l2(ByVal ParamArray chiave As Integer())
+    End Sub
+
+    Public Sub att_ass_im(ByVal chiave As Integer(), ByVal flag As Boolean)
+    End Sub
+
+    Public Sub att_travaso(ByVal recipienti As Integer(), ByVal flag As Boolean)
+    End Sub
+
+    Public Sub att_travaso2(ByVal recipienti As Integer(), ByVal flag As Boolean, ByVal pieno As Integer)
+    End Sub
+
+    Public Sub att_travaso_bott(ByVal recipienti As Integer(), ByVal flag As Boolean)
+    End Sub
+
+    Public Sub att_travaso_bott2(ByVal recipienti As Integer(), ByVal flag As Boolean, ByVal pieno As Integer)
+    End Sub
+End Module

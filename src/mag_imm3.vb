@@ -1,0 +1,7 @@
+''' <summary>A hidden form that stores two pictures; the art is missing, so both are blank.</summary>
+Public Class mag_imm3
+    Inherits Form
+
+    Friend PictureBox58 As New PictureBox With {.Image = New Bitmap(450, 250)}
+    Friend PictureBox59 As New PictureBox With {.Image = New Bitmap(450, 250)}
+End Class

@@ -1,0 +1,24 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Shows the program's window once, as Sub Main does; its Load runs partenza.</summary>
+Module Programma
+    Function schermo() As MathExercises.My.MyProject.MyForms
+        Return MathExercises.My.MyProject.Forms
+    End Function
+
+    Sub avvia()
+        If Not schermo.MainForm.Visible Then schermo.MainForm.Show()
+        n_intervento = -1
+        comincia()
+    End Sub
+
+    ''' <summary>Opens a unit from its menu button.</summary>
+    Sub apri(ByVal unita As Integer)
+        avvia()
+        ct(Array.IndexOf(InterventionMinusOne.unita, unita) + 1).PerformClick()
+    End Sub
+
+    Function visibili(Of T As Control)(ByVal v As T()) As Integer
+        Return v.Skip(1).Count(Function(c) c.Visible)
+    End Function
+End Module
