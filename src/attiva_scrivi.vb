@@ -1,24 +1,122 @@
-''' <summary>The checks of typed answers: in white cards, in the expression box and in tables.</summary>
+''' <summary>
+''' The checks of typed answers: in white cards, in the expression box and in tables. A later
+''' sub-step's call with 0 or Nothing arms again what the step's first call armed; a wrong box
+''' is put back as it was before the pupil typed.
+''' </summary>
 Module attiva_scrivi
+    ''' <summary>One box to check: its text before typing and the texts it is accepted with.</summary>
+    Friend Class attesa
+        Public casella As TextBox
+        Public base As String
+        Public accettate As String()
+    End Class
+
+    ' What the step's first call armed, for the later calls that pass 0 or Nothing.
+    Private ultime As List(Of attesa)
+    Private ultima_forma As Func(Of String, String)
+
+    ' Arms the check of the boxes; forma puts a text in the form it is compared in.
+    Private Sub arma_caselle(ByVal lista As List(Of attesa), ByVal forma As Func(Of String, String))
+        ultime = lista
+        ultima_forma = forma
+        attiva.arma(Function()
+                        Dim giuste = True
+                        For Each at In lista
+                            Dim scritto = forma(at.casella.Text)
+                            If Not at.accettate.Any(Function(s) forma(s) = scritto) Then
+                                at.casella.Text = at.base
+                                giuste = False
+                            End If
+                        Next
+                        Return giuste
+                    End Function)
+        Dim prima = lista(0).casella
+        prima.Focus()
+        prima.SelectionStart = prima.TextLength
+    End Sub
+
+    Private Function attesa_di(ByVal casella As TextBox, ByVal ParamArray accettate As String()) As attesa
+        Return New attesa With {.casella = casella, .base = casella.Text, .accettate = accettate}
+    End Function
+
+    ' Text as typed, less the spaces at its ends.
+    Private Function uguale(ByVal s As String) As String
+        Return Trim(s)
+    End Function
+
+    ' The text of a sentence with the answer typed in place of the dots before its ending.
+    Private Function al_posto_dei_punti(ByVal testo As String, ByVal risposta As String, ByVal finale As String, ByVal punti As Integer) As String
+        Return Left(testo, Len(testo) - Len(finale) - punti) & risposta & finale
+    End Function
+
+    ''' <summary>The answer is typed after the text already in tt(n), the expression box.</summary>
     Public Sub att_scrivi_etich_t_3b(ByVal risposta As Object, ByVal n As Integer, ByVal flag As Boolean)
+        Dim c = tt(n)
+        arma_caselle(New List(Of attesa) From {attesa_di(c, c.Text & risposta)}, AddressOf uguale)
     End Sub
 
+    ''' <summary>One of the accepted forms is typed into the white card t2_t(n).</summary>
     Public Sub att_scrivi_etich_mult_t2_2(ByVal risposte As Object, ByVal n As Integer)
+        att_scrivi_etich_mult_t2_3(risposte, n, True)
     End Sub
 
+    ''' <summary>As att_scrivi_etich_mult_t2_2; Nothing arms again the forms of the step's first call.</summary>
     Public Sub att_scrivi_etich_mult_t2_3(ByVal risposte As Object, ByVal n As Integer, ByVal flag As Boolean)
+        If risposte Is Nothing Then
+            arma_caselle(ultime, ultima_forma)
+        Else
+            arma_caselle(New List(Of attesa) From {attesa_di(t2_t(n), risposte)}, AddressOf uguale)
+        End If
     End Sub
 
+    ''' <summary>As att_scrivi_etich_mult_t2_3, with the spaces the pupil types left out of the comparison.</summary>
     Public Sub att_scrivi_etich_mult_spazio_t2_3(ByVal risposte As Object, ByVal n As Integer, ByVal flag As Boolean)
+        arma_caselle(New List(Of attesa) From {attesa_di(t2_t(n), risposte)}, Function(s) Replace(s, " ", ""))
     End Sub
 
+    ' The common body of the tables: the answer of row righe(k) is typed at the end of the row,
+    ' or, with finali, in place of the dots before the row's ending.
+    Private Sub tabella(ByVal risposte As Object, ByVal righe As Object, ByVal caselle As Object, ByVal finali As Object, ByVal punti As Object,
+                        ByVal forma As Func(Of String, String))
+        If TypeOf risposte Is Array Then
+            Dim lista As New List(Of attesa)
+            For k = 0 To risposte.Length - 1
+                Dim c As TextBox = caselle(righe(k))
+                If finali Is Nothing Then
+                    lista.Add(attesa_di(c, c.Text & risposte(k)))
+                Else
+                    lista.Add(attesa_di(c, al_posto_dei_punti(c.Text, risposte(k), finali(k), punti(k))))
+                End If
+            Next
+            arma_caselle(lista, forma)
+        Else
+            arma_caselle(ultime, ultima_forma)
+        End If
+    End Sub
+
+    ''' <summary>Each answer is typed at the end of its row: answers, rows, boxes.</summary>
     Public Sub att_scrivi_tab_t_3(Optional ByVal risposte As Object = 0, Optional ByVal righe As Object = 0, Optional ByVal caselle As Object = 0, Optional ByVal flag As Object = 0)
+        tabella(risposte, righe, caselle, Nothing, Nothing, AddressOf uguale)
     End Sub
 
+    ''' <summary>As att_scrivi_tab_t_3, compared in capitals.</summary>
     Public Sub att_scrivi_tab_ucase_t_3(Optional ByVal risposte As Object = 0, Optional ByVal righe As Object = 0, Optional ByVal caselle As Object = 0, Optional ByVal flag As Object = 0)
+        tabella(risposte, righe, caselle, Nothing, Nothing, Function(s) UCase(Trim(s)))
     End Sub
 
+    ''' <summary>
+    ''' Each answer is typed in place of the ".." before its row's ending: answers, rows, boxes,
+    ''' endings, the number of dots.
+    ''' </summary>
     Public Sub att_scrivi_tab_mezzo_t_6(Optional ByVal risposte As Object = 0, Optional ByVal righe As Object = 0, Optional ByVal caselle As Object = 0,
-                                        Optional ByVal suffissi As Object = 0, Optional ByVal lunghezze As Object = 0, Optional ByVal flag As Object = 0)
+                                        Optional ByVal finali As Object = 0, Optional ByVal punti As Object = 0, Optional ByVal flag As Object = 0)
+        tabella(risposte, righe, caselle, finali, punti, AddressOf uguale)
+    End Sub
+
+    ''' <summary>The answer is typed in place of the dots before the ending of a sentence.</summary>
+    Friend Sub scrivi_al_posto_dei_punti(ByVal risposta As String, ByVal casella As TextBox, ByVal finale As String, ByVal punti As Integer)
+        arma_caselle(New List(Of attesa) From {attesa_di(casella, al_posto_dei_punti(casella.Text, risposta, finale, punti))}, AddressOf uguale)
+        casella.SelectionStart = Len(casella.Text) - Len(finale) - punti
+        casella.SelectionLength = punti
     End Sub
 End Module

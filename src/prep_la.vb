@@ -1,10 +1,38 @@
+''' <summary>Labels: each builder takes the next free labels of its array, one per text.</summary>
 Module prep_la
-    Public Sub p_l(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object, ByVal a8 As Object, ByVal a9 As Object, ByVal a10 As Object)
+    Private ReadOnly allineamenti As ContentAlignment() = {ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight}
+
+    ' The common body: bordo 0 none, 1 single, 2 sunken; allinea 0 left, 1 centre, 2 right.
+    Private Sub etichette(ByVal v As Label(), ByVal altezze As Object, ByVal larghezze As Object, ByVal testi As Object, ByVal xs As Object, ByVal ys As Object,
+                          ByVal fonts As Object, ByVal bordi As Object, ByVal allinea As Object, ByVal scritte As Object, ByVal sfondi As Object)
+        For i = 0 To testi.Length - 1
+            Dim c = prossimo(v)
+            mostra(c, el(xs, i), el(ys, i), el(larghezze, i), el(altezze, i), testi(i))
+            c.Font = el(fonts, i)
+            c.BorderStyle = el(bordi, i)
+            c.TextAlign = allineamenti(el(allinea, i))
+            c.ForeColor = el(scritte, i)
+            c.BackColor = el(sfondi, i)
+        Next
     End Sub
 
-    Public Sub p_l2_7(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object)
+    ''' <summary>Labels on lt: heights, widths, texts, x, y, background colours, fonts, borders, alignments, text colours.</summary>
+    Public Sub p_l(ByVal altezze As Object, ByVal larghezze As Object, ByVal testi As Object, ByVal xs As Object, ByVal ys As Object, ByVal sfondi As Object,
+                   ByVal fonts As Object, ByVal bordi As Object, ByVal allinea As Object, ByVal scritte As Object)
+        etichette(lt, altezze, larghezze, testi, xs, ys, fonts, bordi, allinea, scritte, sfondi)
     End Sub
 
-    Public Sub p_l1_11(ByVal a1 As Object, ByVal a2 As Object, ByVal a3 As Object, ByVal a4 As Object, ByVal a5 As Object, ByVal a6 As Object, ByVal a7 As Object, ByVal a8 As Object, ByVal a9 As Object, ByVal a10 As Object)
+    ''' <summary>Headings on l2_t: heights, widths, x, y, texts, font size, colours.</summary>
+    Public Sub p_l2_7(ByVal altezze As Object, ByVal larghezze As Object, ByVal xs As Object, ByVal ys As Object, ByVal testi As Object, ByVal dimensione As Integer, ByVal colori As Object)
+        etichette(l2_t, altezze, larghezze, testi, xs, ys, New Font("arial", dimensione * rst, FontStyle.Bold), 0, 1, Color.Black, colori)
+    End Sub
+
+    ''' <summary>
+    ''' Labels on l1_t, numbered on across calls within an exercise: heights, widths, texts, x,
+    ''' y, fonts, borders, alignments, text colours, background colours.
+    ''' </summary>
+    Public Sub p_l1_11(ByVal altezze As Object, ByVal larghezze As Object, ByVal testi As Object, ByVal xs As Object, ByVal ys As Object, ByVal fonts As Object,
+                       ByVal bordi As Object, ByVal allinea As Object, ByVal scritte As Object, ByVal sfondi As Object)
+        etichette(l1_t, altezze, larghezze, testi, xs, ys, fonts, bordi, allinea, scritte, sfondi)
     End Sub
 End Module

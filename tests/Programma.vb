@@ -18,6 +18,11 @@ Module Programma
         ct(Array.IndexOf(InterventionMinusOne.unita, unita) + 1).PerformClick()
     End Sub
 
+    ''' <summary>Continua, which runs the same check as Invio.</summary>
+    Sub continua()
+        schermo.MainForm.continua.PerformClick()
+    End Sub
+
     Function visibili(Of T As Control)(ByVal v As T()) As Integer
         Return v.Skip(1).Count(Function(c) c.Visible)
     End Function
