@@ -70,6 +70,8 @@ Module ExerciseGenerator
         usati.Clear()
         MainForm.curs.Visible = False
         MainForm.messaggio.Text = ""
+        attiva.orologio.Stop()
+        MainForm.tempo.Text = ""
     End Sub
 
     ''' <summary>scarica_es, and the instruction panel and the step memory too.</summary>

@@ -11,6 +11,7 @@ Public Class MainForm
     Friend conta_es As New Label With {.AutoSize = True}
     Friend curs As New Label With {.BackColor = Color.Red, .Visible = False}
     Friend messaggio As New Label With {.AutoSize = True, .ForeColor = Color.Red}
+    Friend tempo As New Label With {.AutoSize = True, .Font = New Font("arial", 14, FontStyle.Bold)}
     Friend cons As New Label With {.Visible = False}
     Friend spieg As New Label With {.Visible = False, .BackColor = Color.LightYellow}
 
@@ -18,7 +19,7 @@ Public Class MainForm
         Text = "Esercizi di matematica - classe 3"
         KeyPreview = True
         Bounds = Screen.PrimaryScreen.Bounds
-        Controls.AddRange(New Control() {rit, continua, conta_es, curs, messaggio, cons, spieg})
+        Controls.AddRange(New Control() {rit, continua, conta_es, curs, messaggio, tempo, cons, spieg})
     End Sub
 
     Protected Overrides Sub OnLoad(ByVal e As EventArgs)

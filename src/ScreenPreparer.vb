@@ -7,6 +7,7 @@ Module ScreenPreparer
         MainForm.continua.SetBounds(590 * rs, 555 * rsh, 100 * rs, 30 * rsh)
         MainForm.conta_es.Location = New Point(560 * rs, 562 * rsh)
         MainForm.messaggio.Location = New Point(10 * rs, 562 * rsh)
+        MainForm.tempo.Location = New Point(300 * rs, 100 * rsh)
         MainForm.rit.Visible = True
         MainForm.continua.Visible = True
     End Sub
@@ -17,22 +18,20 @@ Module ScreenPreparer
         entrata.ritorno()
     End Sub
 
+    ' The boxes of the timed table, in the order of its prompts.
+    Friend caselle_vel As New List(Of TextBox)
+
     ''' <summary>The ten prompts of a timed table in a column, each with a box for the product.</summary>
     Public Sub p_calc_vel(ByVal domande As String(), ByVal larghezza As Integer)
+        caselle_vel.Clear()
         For i = 0 To domande.Length - 1
-            Dim y = (100 + i * 42) * rsh
-            With prossimo(lt)
-                .Text = domande(i)
-                .Font = New Font("arial", 14 * rst, FontStyle.Bold)
-                .SetBounds(20 * rs, y, larghezza * rs, 36 * rsh)
-                .Visible = True
-            End With
-            With prossimo(tt)
-                .Font = New Font("arial", 14 * rst, FontStyle.Bold)
-                .SetBounds((25 + larghezza) * rs, y, 80 * rs, 36 * rsh)
-                .Visible = True
-                .BringToFront()
-            End With
+            Dim domanda = prossimo(lt)
+            mostra(domanda, 20, 100 + i * 42, larghezza, 36, domande(i))
+            Dim c = prossimo(tt)
+            mostra(c, 25 + larghezza, 100 + i * 42, 80, 36, "")
+            domanda.Font = New Font("arial", 14 * rst, FontStyle.Bold)
+            c.Font = domanda.Font
+            caselle_vel.Add(c)
         Next
     End Sub
 End Module

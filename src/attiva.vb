@@ -80,7 +80,53 @@ Module attiva
         entrata.ritorno()
     End Sub
 
+    ' The timed table: its answers, its seconds and when its time runs out.
+    Private risposte_vel As Object
+    Private secondi_vel As Integer
+    Friend scadenza As Date
+    Friend WithEvents orologio As New Timer With {.Interval = 1000}
+
+    ''' <summary>
+    ''' The timed table: the time runs from now, and Invio checks the boxes of p_calc_vel against
+    ''' the answers by index. A wrong box turns red and is emptied; when the time has run out
+    ''' the drill is not passed and every box is emptied. A call with 0 or no arguments runs the
+    ''' drill again with the first call's seconds and answers.
+    ''' </summary>
     Public Sub att_calc_vel(Optional ByVal secondi As Object = 0, Optional ByVal risposte As Object = 0)
+        If TypeOf risposte Is Array Then
+            risposte_vel = risposte
+            secondi_vel = secondi
+        End If
+        scadenza = Now.AddSeconds(secondi_vel)
+        orologio.Start()
+        caselle_vel(0).Focus()
+        arma(Function()
+                 orologio.Stop()
+                 Dim in_tempo = Now <= scadenza
+                 Dim giuste = in_tempo
+                 For i = 0 To risposte_vel.Length - 1
+                     Dim c = caselle_vel(i)
+                     If Trim(c.Text) = risposte_vel(i) Then
+                         c.ResetBackColor()
+                     Else
+                         c.BackColor = Color.Red
+                         c.Text = ""
+                         giuste = False
+                     End If
+                     If Not in_tempo Then c.Text = ""
+                 Next
+                 Return giuste
+             End Function)
+    End Sub
+
+    Private Sub orologio_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles orologio.Tick
+        Dim resto = Math.Ceiling((scadenza - Now).TotalSeconds)
+        If resto > 0 Then
+            MainForm.tempo.Text = "Tempo: " & resto & " secondi"
+        Else
+            MainForm.tempo.Text = "Tempo scaduto!"
+            orologio.Stop()
+        End If
     End Sub
 
     Public Sub att_operaz(Optional ByVal car As Object = Nothing, Optional ByVal colonne As Object = Nothing, Optional ByVal righe As Object = Nothing,
