@@ -161,7 +161,7 @@ Module ExerciseModule2
                             att_scrivi_etich_t_3b("=5", 1, True)
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("-2", 1, True)
+                        att_scrivi_etich_t_3b("=5", 1, True)
                 End Select
                 '********************************************
             Case Is = 5 ' conclusione
@@ -231,7 +231,7 @@ Module ExerciseModule2
                             att_scrivi_etich_t_3b("+5", 1, True)
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("-2", 1, True)
+                        att_scrivi_etich_t_3b("+5", 1, True)
                 End Select
 
 
@@ -338,7 +338,7 @@ Module ExerciseModule2
                             att_scrivi_etich_t_3b("8+", 1, True)
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("7", 1, True)
+                        att_scrivi_etich_t_3b("8+", 1, True)
                 End Select
 
 
@@ -424,7 +424,7 @@ Module ExerciseModule2
                             att_scrivi_etich_t_3b("4x", 1, True)
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("7", 1, True)
+                        att_scrivi_etich_t_3b("4x", 1, True)
                 End Select
 
 
@@ -441,7 +441,7 @@ Module ExerciseModule2
                             att_scrivi_etich_t_3b("5", 1, True)
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("6", 1, True)
+                        att_scrivi_etich_t_3b("5", 1, True)
                 End Select
             Case Is = 4 ' risultato prima espressione seugita dalla seconda
                 Select Case sotto_es
@@ -455,7 +455,7 @@ Module ExerciseModule2
                             att_scrivi_etich_t_3b("=20", 1, True)
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("=14", 1, True)
+                        att_scrivi_etich_t_3b("=20", 1, True)
                 End Select
                 '********************************************
             Case Is = 5 ' conclusione
@@ -536,7 +536,7 @@ Module ExerciseModule2
 
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("7", 1, True)
+                        att_scrivi_etich_t_3b("4", 1, True)
                 End Select
 
 
@@ -554,7 +554,7 @@ Module ExerciseModule2
                             att_scrivi_etich_t_3b("+6", 1, True)
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("6", 1, True)
+                        att_scrivi_etich_t_3b("+6", 1, True)
                 End Select
             Case Is = 4 ' risultato prima espressione seugita dalla seconda
                 Select Case sotto_es
@@ -622,7 +622,7 @@ Module ExerciseModule2
 
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("7", 1, True)
+                        att_scrivi_etich_t_3b("12", 1, True)
                 End Select
 
 
@@ -639,7 +639,7 @@ Module ExerciseModule2
                             att_scrivi_etich_t_3b("+6", 1, True)
                         End If
                     Case Is > 1
-                        att_scrivi_etich_t_3b("6", 1, True)
+                        att_scrivi_etich_t_3b("+6", 1, True)
                 End Select
             Case Is = 4 ' risultato prima espressione seugita dalla seconda
                 Select Case sotto_es

@@ -14,11 +14,14 @@ Module attiva_scrivi
     ' What the step's first call armed, for the later calls that pass 0 or Nothing.
     Private ultime As List(Of attesa)
     Private ultima_forma As Func(Of String, String)
+    Private ultimo_cursore As Boolean
 
-    ' Arms the check of the boxes; forma puts a text in the form it is compared in.
-    Private Sub arma_caselle(ByVal lista As List(Of attesa), ByVal forma As Func(Of String, String))
+    ' Arms the check of the boxes; forma puts a text in the form it is compared in; cursore
+    ' gives the first box the cursor.
+    Private Sub arma_caselle(ByVal lista As List(Of attesa), ByVal forma As Func(Of String, String), Optional ByVal cursore As Boolean = True)
         ultime = lista
         ultima_forma = forma
+        ultimo_cursore = cursore
         attiva.arma(Function()
                         Dim giuste = True
                         For Each at In lista
@@ -30,13 +33,16 @@ Module attiva_scrivi
                         Next
                         Return giuste
                     End Function)
+        If Not cursore Then Return
         Dim prima = lista(0).casella
         prima.Focus()
         prima.SelectionStart = prima.TextLength
     End Sub
 
-    Private Function attesa_di(ByVal casella As TextBox, ByVal ParamArray accettate As String()) As attesa
-        Return New attesa With {.casella = casella, .base = casella.Text, .accettate = accettate}
+    Private Function attesa_di(ByVal casella As TextBox, ByVal accettate As Object) As attesa
+        If TypeOf accettate Is String Then accettate = {accettate}
+        Dim forme = CType(accettate, IEnumerable).Cast(Of Object).Select(Function(x) CStr(x)).ToArray()
+        Return New attesa With {.casella = casella, .base = casella.Text, .accettate = forme}
     End Function
 
     ' Text as typed, less the spaces at its ends.
@@ -52,7 +58,7 @@ Module attiva_scrivi
     ''' <summary>The answer is typed after the text already in tt(n), the expression box.</summary>
     Public Sub att_scrivi_etich_t_3b(ByVal risposta As Object, ByVal n As Integer, ByVal flag As Boolean)
         Dim c = tt(n)
-        arma_caselle(New List(Of attesa) From {attesa_di(c, c.Text & risposta)}, AddressOf uguale)
+        arma_caselle(New List(Of attesa) From {attesa_di(c, c.Text & risposta)}, AddressOf uguale, flag)
     End Sub
 
     ''' <summary>One of the accepted forms is typed into the white card t2_t(n).</summary>
@@ -63,21 +69,21 @@ Module attiva_scrivi
     ''' <summary>As att_scrivi_etich_mult_t2_2; Nothing arms again the forms of the step's first call.</summary>
     Public Sub att_scrivi_etich_mult_t2_3(ByVal risposte As Object, ByVal n As Integer, ByVal flag As Boolean)
         If risposte Is Nothing Then
-            arma_caselle(ultime, ultima_forma)
+            arma_caselle(ultime, ultima_forma, flag)
         Else
-            arma_caselle(New List(Of attesa) From {attesa_di(t2_t(n), risposte)}, AddressOf uguale)
+            arma_caselle(New List(Of attesa) From {attesa_di(t2_t(n), risposte)}, AddressOf uguale, flag)
         End If
     End Sub
 
     ''' <summary>As att_scrivi_etich_mult_t2_3, with the spaces the pupil types left out of the comparison.</summary>
     Public Sub att_scrivi_etich_mult_spazio_t2_3(ByVal risposte As Object, ByVal n As Integer, ByVal flag As Boolean)
-        arma_caselle(New List(Of attesa) From {attesa_di(t2_t(n), risposte)}, Function(s) Replace(s, " ", ""))
+        arma_caselle(New List(Of attesa) From {attesa_di(t2_t(n), risposte)}, Function(s) Replace(s, " ", ""), flag)
     End Sub
 
     ' The common body of the tables: the answer of row righe(k) is typed at the end of the row,
     ' or, with finali, in place of the dots before the row's ending.
     Private Sub tabella(ByVal risposte As Object, ByVal righe As Object, ByVal caselle As Object, ByVal finali As Object, ByVal punti As Object,
-                        ByVal forma As Func(Of String, String))
+                        ByVal forma As Func(Of String, String), ByVal flag As Object)
         If TypeOf risposte Is Array Then
             Dim lista As New List(Of attesa)
             For k = 0 To risposte.Length - 1
@@ -88,20 +94,20 @@ Module attiva_scrivi
                     lista.Add(attesa_di(c, al_posto_dei_punti(c.Text, risposte(k), finali(k), punti(k))))
                 End If
             Next
-            arma_caselle(lista, forma)
+            arma_caselle(lista, forma, flag)
         Else
-            arma_caselle(ultime, ultima_forma)
+            arma_caselle(ultime, ultima_forma, ultimo_cursore)
         End If
     End Sub
 
     ''' <summary>Each answer is typed at the end of its row: answers, rows, boxes.</summary>
     Public Sub att_scrivi_tab_t_3(Optional ByVal risposte As Object = 0, Optional ByVal righe As Object = 0, Optional ByVal caselle As Object = 0, Optional ByVal flag As Object = 0)
-        tabella(risposte, righe, caselle, Nothing, Nothing, AddressOf uguale)
+        tabella(risposte, righe, caselle, Nothing, Nothing, AddressOf uguale, flag)
     End Sub
 
     ''' <summary>As att_scrivi_tab_t_3, compared in capitals.</summary>
     Public Sub att_scrivi_tab_ucase_t_3(Optional ByVal risposte As Object = 0, Optional ByVal righe As Object = 0, Optional ByVal caselle As Object = 0, Optional ByVal flag As Object = 0)
-        tabella(risposte, righe, caselle, Nothing, Nothing, Function(s) UCase(Trim(s)))
+        tabella(risposte, righe, caselle, Nothing, Nothing, Function(s) UCase(Trim(s)), flag)
     End Sub
 
     ''' <summary>
@@ -110,12 +116,12 @@ Module attiva_scrivi
     ''' </summary>
     Public Sub att_scrivi_tab_mezzo_t_6(Optional ByVal risposte As Object = 0, Optional ByVal righe As Object = 0, Optional ByVal caselle As Object = 0,
                                         Optional ByVal finali As Object = 0, Optional ByVal punti As Object = 0, Optional ByVal flag As Object = 0)
-        tabella(risposte, righe, caselle, finali, punti, AddressOf uguale)
+        tabella(risposte, righe, caselle, finali, punti, AddressOf uguale, flag)
     End Sub
 
     ''' <summary>The answer is typed in place of the dots before the ending of a sentence.</summary>
-    Friend Sub scrivi_al_posto_dei_punti(ByVal risposta As String, ByVal casella As TextBox, ByVal finale As String, ByVal punti As Integer)
-        arma_caselle(New List(Of attesa) From {attesa_di(casella, al_posto_dei_punti(casella.Text, risposta, finale, punti))}, AddressOf uguale)
+    Friend Sub scrivi_al_posto_dei_punti(ByVal risposta As String, ByVal casella As TextBox, ByVal finale As String, ByVal punti As Integer, ByVal cursore As Boolean)
+        arma_caselle(New List(Of attesa) From {attesa_di(casella, al_posto_dei_punti(casella.Text, risposta, finale, punti))}, AddressOf uguale, cursore)
         casella.SelectionStart = Len(casella.Text) - Len(finale) - punti
         casella.SelectionLength = punti
     End Sub

@@ -18,6 +18,15 @@ Module Programma
         ct(Array.IndexOf(InterventionMinusOne.unita, unita) + 1).PerformClick()
     End Sub
 
+    ''' <summary>Goes to a step of the open unit, as the engine does between exercises.</summary>
+    Sub vai(ByVal esercizio As Integer, Optional ByVal passo As Integer = 1)
+        If esercizio <> esercx Then scarica_es()
+        esercx = esercizio
+        ne = passo
+        sotto_es = 1
+        entrata.ritorno()
+    End Sub
+
     ''' <summary>Continua, which runs the same check as Invio.</summary>
     Sub continua()
         schermo.MainForm.continua.PerformClick()
