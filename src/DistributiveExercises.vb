@@ -155,7 +155,7 @@ Module DistributiveExercises
                             ' 2 and 0 in columns 3 and 4, with x and = in column 5, on rows 2 and
                             ' 3.
                             p_operaz(5, 350, 30, 30, 18, 5, {"3", "5", "x", "2", "0", "="}, New Integer(5) {3, 4, 5, 3, 4, 5}, New Integer(5) {2, 2, 2, 3, 3, 3},
-                                    {2, 8, 14}, New Integer(2) {4, 4, 4}, New Integer(2) {4, 4, 4}, 18, 3)
+                                    {2, 8, 14}, New Integer(2) {4, 4, 4}, New Integer(2) {4, 10, 16}, 18, 3)
                             Dim testo As Object = "Scrivi il risultato"
                             ' Read from column 2 to 4, row 4 gives 7, 0, 0, i.e. 35x20 = 700. The
                             ' arrays pair by position, so the digits follow the column list 3, 2,
@@ -247,7 +247,7 @@ Module DistributiveExercises
                             p_cons8("Per risolvere l'espressione devi fare 3 operazioni cioè le due moltiplicazioni dentro le parentesi e poi sommare i risultati. Comincia a risolvere la prima operazione che vedi già scritta nel quadrettato.",
                              100, 12, 12, 1, True, spieg_operaz, 1)
                             p_operaz(5, 350, 30, 30, 18, 5, {"2", "8", "x", "2", "0", "="}, New Integer(5) {3, 4, 5, 3, 4, 5}, New Integer(5) {2, 2, 2, 3, 3, 3},
-                                    {2, 8, 14}, New Integer(2) {4, 4, 4}, New Integer(2) {4, 4, 4}, 18, 3)
+                                    {2, 8, 14}, New Integer(2) {4, 4, 4}, New Integer(2) {4, 10, 16}, 18, 3)
                             Dim testo As Object = "Scrivi il risultato"
                             ' Same layout as esercizio05: row 4 reads 5, 6, 0 from column 2, i.e.
                             ' 28x20 = 560.

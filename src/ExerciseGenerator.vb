@@ -71,6 +71,7 @@ Module ExerciseGenerator
         MainForm.curs.Visible = False
         MainForm.messaggio.Text = ""
         attiva.orologio.Stop()
+        attiva.op_attiva = False
         MainForm.tempo.Text = ""
     End Sub
 

@@ -36,6 +36,12 @@ Public Class MainForm
         End If
     End Sub
 
+    ' A key typed while a column operation is armed goes to its grid.
+    Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
+        MyBase.OnKeyPress(e)
+        e.Handled = attiva.tasto(e.KeyChar)
+    End Sub
+
     Private Sub continua_Click(ByVal sender As Object, ByVal e As EventArgs) Handles continua.Click
         attiva.invio()
     End Sub

@@ -22,6 +22,7 @@ Module attiva
     ''' <summary>The next step; after the last step of the exercise, its closing panel.</summary>
     Friend Sub giusto()
         controllo = Nothing
+        op_attiva = False
         ne += 1
         sotto_es = 1
         If ne > eserc(esercx) Then
@@ -129,15 +130,70 @@ Module attiva
         End If
     End Sub
 
+    ' The column operation: the characters the pupil types with their columns and rows, where
+    ' the result starts, the step texts with the count of right entries after which each one
+    ' replaces the panel text, and how many are typed so far.
+    Private op_car, op_col, op_rig, op_ris, op_testi, op_dopo As Object
+    Private op_fatti As Integer
+    Friend op_attiva As Boolean
+
+    ''' <summary>
+    ''' The pupil types car(k) in the cell at colonne(k), righe(k), one after the other;
+    ''' MainForm.curs marks the cell expected next. inizio_ris is the index where the result
+    ''' starts (written in blue); testi(j) replaces the panel text after dopo(j) right entries.
+    ''' The grid's size and result lines are p_operaz's. A call with zeros or no arguments goes
+    ''' on with the same data.
+    ''' </summary>
     Public Sub att_operaz(Optional ByVal car As Object = Nothing, Optional ByVal colonne As Object = Nothing, Optional ByVal righe As Object = Nothing,
-                          Optional ByVal n_testi As Object = Nothing, Optional ByVal testi As Object = Nothing, Optional ByVal n_curs As Object = Nothing,
+                          Optional ByVal inizio_ris As Object = Nothing, Optional ByVal testi As Object = Nothing, Optional ByVal dopo As Object = Nothing,
                           Optional ByVal col1 As Object = Nothing, Optional ByVal col2 As Object = Nothing, Optional ByVal num As Object = Nothing)
+        If TypeOf car Is Array Then
+            op_car = car : op_col = colonne : op_rig = righe : op_ris = inizio_ris : op_testi = testi : op_dopo = dopo
+            If sotto_es = 1 Then
+                op_fatti = 0
+                testi_dopo(0)
+            End If
+        End If
+        op_attiva = True
+        metti_cursore(op_col(op_fatti), op_rig(op_fatti))
     End Sub
 
+    ''' <summary>As att_operaz, on a grid whose cells the pupil fills from blank.</summary>
     Public Sub att_operaz_2(Optional ByVal car As Object = Nothing, Optional ByVal colonne As Object = Nothing, Optional ByVal righe As Object = Nothing,
-                            Optional ByVal n_testi As Object = Nothing, Optional ByVal testi As Object = Nothing, Optional ByVal n_curs As Object = Nothing,
+                            Optional ByVal inizio_ris As Object = Nothing, Optional ByVal testi As Object = Nothing, Optional ByVal dopo As Object = Nothing,
                             Optional ByVal col1 As Object = Nothing, Optional ByVal col2 As Object = Nothing, Optional ByVal num As Object = Nothing)
+        att_operaz(car, colonne, righe, inizio_ris, testi, dopo, col1, col2, num)
     End Sub
+
+    ' The step texts due after n right entries.
+    Private Sub testi_dopo(ByVal n As Integer)
+        For j = 0 To op_testi.Length - 1
+            If el(op_dopo, j) = n AndAlso op_testi(j) IsNot Nothing Then MainForm.cons.Text = op_testi(j)
+        Next
+    End Sub
+
+    ''' <summary>A key typed while a column operation is armed: right goes on, wrong is an error.</summary>
+    Friend Function tasto(ByVal ch As Char) As Boolean
+        If Not op_attiva Then Return False
+        If UCase(ch) = UCase(op_car(op_fatti)) Then
+            With celle(op_rig(op_fatti) * 100 + op_col(op_fatti))
+                .Text = op_car(op_fatti)
+                .ForeColor = If(op_fatti >= el(op_ris, 0), Color.Blue, Color.Black)
+            End With
+            op_fatti += 1
+            testi_dopo(op_fatti)
+            If op_fatti > UBound(op_car) Then
+                op_attiva = False
+                MainForm.curs.Visible = False
+                giusto()
+            Else
+                metti_cursore(op_col(op_fatti), op_rig(op_fatti))
+            End If
+        Else
+            sbagliato()
+        End If
+        Return True
+    End Function
 
     Public Sub att_spost_l1(ByVal etichette As Integer())
     End Sub
