@@ -66,12 +66,12 @@ Module attiva_scrivi
         att_scrivi_etich_mult_t2_3(risposte, n, True)
     End Sub
 
-    ''' <summary>As att_scrivi_etich_mult_t2_2; Nothing arms again the forms of the step's first call.</summary>
+    ''' <summary>As att_scrivi_etich_mult_t2_2; Nothing or 0 arms again the forms of the step's first call.</summary>
     Public Sub att_scrivi_etich_mult_t2_3(ByVal risposte As Object, ByVal n As Integer, ByVal flag As Boolean)
-        If risposte Is Nothing Then
-            arma_caselle(ultime, ultima_forma, flag)
-        Else
+        If TypeOf risposte Is Array Then
             arma_caselle(New List(Of attesa) From {attesa_di(t2_t(n), risposte)}, AddressOf uguale, flag)
+        Else
+            arma_caselle(ultime, ultima_forma, ultimo_cursore)
         End If
     End Sub
 
