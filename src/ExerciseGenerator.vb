@@ -72,6 +72,8 @@ Module ExerciseGenerator
         MainForm.messaggio.Text = ""
         attiva.orologio.Stop()
         attiva.op_attiva = False
+        attiva.trascinati.Clear()
+        cliccabili.Clear()
         MainForm.tempo.Text = ""
     End Sub
 

@@ -70,7 +70,7 @@ Module ExerciseRunner3
                                 att_ass_l2(2, 4, 1, 3, 6, 5)
                         End Select
                     Case Is > 1
-                        att_ass_l2(2, 4, 1, 3)
+                        att_ass_l2(2, 4, 1, 3, 6, 5)
                 End Select
         End Select
     End Sub

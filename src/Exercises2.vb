@@ -140,7 +140,7 @@ Module Exercises2
                         attiva.att_ass_im({2, 3, 1, 4}, True)
                     End If
                 Case Is > 1
-                    attiva.att_ass_im({4, 1, 5, 3, 2}, True)
+                    attiva.att_ass_im({2, 3, 1, 4}, True)
             End Select
         End If
     End Sub
@@ -160,7 +160,7 @@ Module Exercises2
                         attiva.att_ass_l2({3, 2, 4, 1})
                     End If
                 Case Is > 1
-                    attiva.att_ass_l2({2, 5, 3, 4, 6, 1})
+                    attiva.att_ass_l2({3, 2, 4, 1})
             End Select
         End If
     End Sub
@@ -178,7 +178,7 @@ Module Exercises2
                         attiva.att_ass_l2({2, 1, 4, 3})
                     End If
                 Case Is > 1
-                    attiva.att_ass_l2({2, 5, 3, 4, 6, 1})
+                    attiva.att_ass_l2({2, 1, 4, 3})
             End Select
         End If
     End Sub
@@ -196,7 +196,7 @@ Module Exercises2
                         attiva.att_ass_l2({4, 2, 3, 1})
                     End If
                 Case Is > 1
-                    attiva.att_ass_l2({2, 5, 3, 4, 6, 1})
+                    attiva.att_ass_l2({4, 2, 3, 1})
             End Select
         End If
     End Sub

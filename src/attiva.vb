@@ -195,13 +195,83 @@ Module attiva
         Return True
     End Function
 
+    ' The controls the pupil may drag now, and where the pointer took hold of one.
+    Friend trascinati As New List(Of Control)
+    Private presa As Point
+
+    Private Sub trascinabili(ByVal controlli As IEnumerable(Of Control))
+        trascinati.Clear()
+        trascinati.AddRange(controlli)
+        For Each c In trascinati
+            RemoveHandler c.MouseDown, AddressOf prendi
+            RemoveHandler c.MouseMove, AddressOf sposta
+            RemoveHandler c.MouseUp, AddressOf lascia
+            AddHandler c.MouseDown, AddressOf prendi
+            AddHandler c.MouseMove, AddressOf sposta
+            AddHandler c.MouseUp, AddressOf lascia
+        Next
+    End Sub
+
+    Private Sub prendi(ByVal sender As Object, ByVal e As MouseEventArgs)
+        presa = e.Location
+        If trascinati.Contains(sender) Then CType(sender, Control).BringToFront()
+    End Sub
+
+    Private Sub sposta(ByVal sender As Object, ByVal e As MouseEventArgs)
+        Dim c As Control = sender
+        If e.Button <> MouseButtons.Left OrElse Not trascinati.Contains(c) Then Return
+        c.Location = New Point(c.Left + e.X - presa.X, c.Top + e.Y - presa.Y)
+    End Sub
+
+    ' An item dropped beside a card of the matching settles right beside it.
+    Private Sub lascia(ByVal sender As Object, ByVal e As MouseEventArgs)
+        Dim c As Control = sender
+        If Not trascinati.Contains(c) Then Return
+        Dim carta = carte.FirstOrDefault(Function(k) accanto(c, k))
+        If carta IsNot Nothing Then c.Location = New Point(carta.Right + 4, carta.Top)
+    End Sub
+
+    ''' <summary>Whether an item lies beside a card: in its row and near its right edge.</summary>
+    Friend Function accanto(ByVal voce As Control, ByVal carta As Control) As Boolean
+        Return Math.Abs(voce.Top - carta.Top) < carta.Height AndAlso Math.Abs(voce.Left - carta.Right) < 80 * rs
+    End Function
+
+    ''' <summary>
+    ''' The flowchart's sentences l1_t(n) can be dragged; Invio takes the exercise to its check
+    ''' at sub-step 4, where the unit itself judges the positions.
+    ''' </summary>
     Public Sub att_spost_l1(ByVal etichette As Integer())
+        trascinabili(etichette.Select(Function(n) CType(l1_t(n), Control)))
+        controllo = Sub()
+                        sotto_es = 4
+                        entrata.ritorno()
+                    End Sub
     End Sub
 
+    ' The key of the matching: item i belongs beside card chiave(i); a wrong item goes back
+    ' to where it started.
+    Private Sub arma_associazione(ByVal chiave As Integer())
+        trascinabili(voci)
+        arma(Function()
+                 Dim giuste = True
+                 For i = 0 To voci.Count - 1
+                     If Not accanto(voci(i), carte(chiave(i) - 1)) Then
+                         voci(i).Location = partenze(voci(i))
+                         giuste = False
+                     End If
+                 Next
+                 Return giuste
+             End Function)
+    End Sub
+
+    ''' <summary>The items of p_ass_vert_l2_12 go beside their cards: item i beside card chiave(i).</summary>
     Public Sub att_ass_l2(ByVal ParamArray chiave As Integer())
+        arma_associazione(chiave)
     End Sub
 
+    ''' <summary>The pictures of p_ass_vert_im_11 go beside their cards: picture i beside card chiave(i).</summary>
     Public Sub att_ass_im(ByVal chiave As Integer(), ByVal flag As Boolean)
+        arma_associazione(chiave)
     End Sub
 
     Public Sub att_travaso(ByVal recipienti As Integer(), ByVal flag As Boolean)

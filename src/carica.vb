@@ -156,7 +156,17 @@ Module carica_mag_imm_picturebox
     Public mag_imm(300) As PictureBox
     Public Sub carica_mag_imm()
         For n = 1 To 300
-            mag_imm(n) = New PictureBox With {.Image = New Bitmap(100, 100)}
+            mag_imm(n) = New PictureBox With {.Image = immagine_vuota(200, 150)}
         Next
     End Sub
+
+    ''' <summary>A blank placeholder picture: white, with a grey frame.</summary>
+    Friend Function immagine_vuota(ByVal larghezza As Integer, ByVal altezza As Integer) As Bitmap
+        Dim b As New Bitmap(larghezza, altezza)
+        Using g = Graphics.FromImage(b)
+            g.Clear(Color.White)
+            g.DrawRectangle(Pens.Gray, 0, 0, larghezza - 1, altezza - 1)
+        End Using
+        Return b
+    End Function
 End Module

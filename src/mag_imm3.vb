@@ -2,6 +2,6 @@
 Public Class mag_imm3
     Inherits Form
 
-    Friend PictureBox58 As New PictureBox With {.Image = New Bitmap(450, 250)}
-    Friend PictureBox59 As New PictureBox With {.Image = New Bitmap(450, 250)}
+    Friend PictureBox58 As New PictureBox With {.Image = immagine_vuota(250, 450)}
+    Friend PictureBox59 As New PictureBox With {.Image = immagine_vuota(250, 450)}
 End Class

@@ -32,6 +32,11 @@ Module Programma
         schermo.MainForm.continua.PerformClick()
     End Sub
 
+    ''' <summary>A click of the mouse on a control.</summary>
+    Sub clicca(ByVal c As Control)
+        c.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
     Function visibili(Of T As Control)(ByVal v As T()) As Integer
         Return v.Skip(1).Count(Function(c) c.Visible)
     End Function
