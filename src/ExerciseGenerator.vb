@@ -71,6 +71,7 @@ Module ExerciseGenerator
         MainForm.curs.Visible = False
         MainForm.messaggio.Text = ""
         attiva.orologio.Stop()
+        attiva.rubinetto.Stop()
         attiva.op_attiva = False
         attiva.trascinati.Clear()
         cliccabili.Clear()

@@ -27,8 +27,8 @@ Friend Module ExerciseRunner9
                     Dim settimi As String = "questa striscia è divisa in cinque parti uguali, quindi è colorata per un ..."
                     Dim minimo_larghezza() As Integer = {558}
                     Dim minimo_altezza() As Integer = {25}
-                    Dim cx As Integer = calc_posx(1, 68, 6, 1)
-                    Dim cy As Integer = calc_posy(160, 80, 6, 1)
+                    Dim cx = calc_posx(1, 68, 6, 1)
+                    Dim cy = calc_posy(160, 80, 6, 1)
                     ' Only the order counts: entry i is the sentence under strip i. Its
                     ' wording must agree with num_divis and num_colorate at that index.
                     Dim testi() = {metà, terzi, quarti, quinti, sesti, settimi}
@@ -82,8 +82,8 @@ Friend Module ExerciseRunner9
                     Dim minimo_altezza() As Integer = {25}
                     ' The last argument is 3 where every strip has three choices, and 1 where
                     ' it has a single label. That is why testi holds 3 × 6 = 18 entries here.
-                    Dim cx As Integer = calc_posx(50, 150, 6, 3)
-                    Dim cy As Integer = calc_posy(160, 80, 6, 3)
+                    Dim cx = calc_posx(50, 150, 6, 3)
+                    Dim cy = calc_posy(160, 80, 6, 3)
                     Dim testi() As String = {
                         "un terzo", "un quarto", "un quinto",
                         "un terzo", "un quarto", "un quinto",
@@ -139,8 +139,8 @@ Friend Module ExerciseRunner9
                     Dim ottavi As String = "La striscia è divisa in 6 parti e 2 sono colorate, quindi è colorata per 2 ..."
                     Dim minimo_larghezza() As Integer = {558}
                     Dim minimo_altezza() As Integer = {25}
-                    Dim cx As Integer = calc_posx(1, 68, 6, 1)
-                    Dim cy As Integer = calc_posy(160, 80, 6, 1)
+                    Dim cx = calc_posx(1, 68, 6, 1)
+                    Dim cy = calc_posy(160, 80, 6, 1)
                     Dim testi() = {terzi, quarti, quinti, sesti, settimi, ottavi}
                     Dim font() As Font = {New Font("arial", 10 * rsh, FontStyle.Bold)}
                     Dim colS() As Color = {Color.Yellow}
@@ -202,8 +202,8 @@ Friend Module ExerciseRunner9
                     Dim quattro_quinti As String = "4 quinti"
                     Dim minimo_larghezza() As Integer = {150}
                     Dim minimo_altezza() As Integer = {25}
-                    Dim cx As Integer = calc_posx(50, 150, 6, 3)
-                    Dim cy As Integer = calc_posy(160, 80, 6, 3)
+                    Dim cx = calc_posx(50, 150, 6, 3)
+                    Dim cy = calc_posy(160, 80, 6, 3)
                     ' The repeated labels (due_terzi2, due_quinti2, tre_quarti2) are separate
                     ' variables because the same wording appears in two different groups of
                     ' three.
@@ -261,8 +261,8 @@ Friend Module ExerciseRunner9
                     Dim ottavi As String = ""
                     Dim minimo_larghezza() As Integer = {143}
                     Dim minimo_altezza() As Integer = {30}
-                    Dim cx As Integer = calc_posx(410, 68, 6, 1)
-                    Dim cy As Integer = calc_posy(123, 80, 6, 1)
+                    Dim cx = calc_posx(410, 68, 6, 1)
+                    Dim cy = calc_posy(123, 80, 6, 1)
                     Dim testi() = {terzi, quarti, quinti, sesti, settimi, ottavi}
                     Dim font() As Font = {New Font("arial", 12 * rsh, FontStyle.Bold)}
                     Dim colS() As Color = {Color.Yellow}
@@ -311,8 +311,8 @@ Friend Module ExerciseRunner9
                     Dim ottavi As String = ""
                     Dim minimo_larghezza() As Integer = {143}
                     Dim minimo_altezza() As Integer = {30}
-                    Dim cx As Integer = calc_posx(410, 68, 6, 1)
-                    Dim cy As Integer = calc_posy(123, 80, 6, 1)
+                    Dim cx = calc_posx(410, 68, 6, 1)
+                    Dim cy = calc_posy(123, 80, 6, 1)
                     ' The variable names do not describe the content; position in testi
                     ' decides which strip each label belongs to.
                     Dim testi() = {terzi, quarti, quinti, sesti, settimi, ottavi}

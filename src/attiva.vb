@@ -274,15 +274,75 @@ Module attiva
         arma_associazione(chiave)
     End Sub
 
+    ' The pouring: how much is in the big container, how much fills it, and the small
+    ' containers a click pours, with the pieces they are drawn with.
+    Private versato, pieno As Integer
+    Private versabili As New Dictionary(Of Control, Integer)
+    Friend WithEvents rubinetto As New Timer With {.Interval = 20}
+
+    ' A click on small container n of numeri pours it into the big one; with a_goccia the
+    ' click starts pouring by itself, one unit after the other, the white card showing the
+    ' amount, until capienza fills it. Full ends the step; Invio before that is wrong.
+    Private Sub arma_travaso(ByVal numeri As Integer(), ByVal capienza As Integer, ByVal a_goccia As Boolean)
+        If sotto_es = 1 Then versato = 0
+        pieno = capienza
+        versabili.Clear()
+        For Each n In numeri
+            For Each pezzo In recipienti(n - 1)
+                versabili(pezzo) = If(a_goccia, 0, 1)
+                RemoveHandler pezzo.Click, AddressOf versa
+                AddHandler pezzo.Click, AddressOf versa
+            Next
+        Next
+        arma(Function() versato >= pieno)
+    End Sub
+
+    Private Sub versa(ByVal sender As Object, ByVal e As EventArgs)
+        If Not versabili.ContainsKey(sender) Then Return
+        If versabili(sender) = 0 Then
+            rubinetto.Start()
+            Return
+        End If
+        Dim pezzi = recipienti.First(Function(r) r.Contains(sender))
+        For Each pezzo In pezzi
+            versabili.Remove(pezzo)
+        Next
+        pezzi(1).Visible = False
+        aggiungi(1)
+    End Sub
+
+    Private Sub rubinetto_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles rubinetto.Tick
+        aggiungi(Math.Max(1, pieno \ 100))
+        cartellino.Text = versato
+    End Sub
+
+    ' Pours n units; full ends the step.
+    Private Sub aggiungi(ByVal n As Integer)
+        versato = Math.Min(versato + n, pieno)
+        livello(versato / pieno)
+        If versato >= pieno Then
+            rubinetto.Stop()
+            giusto()
+        End If
+    End Sub
+
+    ''' <summary>A click on each of the small containers pours it; the big one is full when all are poured.</summary>
     Public Sub att_travaso(ByVal recipienti As Integer(), ByVal flag As Boolean)
+        arma_travaso(recipienti, recipienti.Length, False)
     End Sub
 
+    ''' <summary>A click on the small container pours it unit by unit until pieno fills the big one.</summary>
     Public Sub att_travaso2(ByVal recipienti As Integer(), ByVal flag As Boolean, ByVal pieno As Integer)
+        arma_travaso(recipienti, pieno, True)
     End Sub
 
+    ''' <summary>As att_travaso, into the bottle.</summary>
     Public Sub att_travaso_bott(ByVal recipienti As Integer(), ByVal flag As Boolean)
+        arma_travaso(recipienti, recipienti.Length, False)
     End Sub
 
+    ''' <summary>As att_travaso2, into the bottle.</summary>
     Public Sub att_travaso_bott2(ByVal recipienti As Integer(), ByVal flag As Boolean, ByVal pieno As Integer)
+        arma_travaso(recipienti, pieno, True)
     End Sub
 End Module

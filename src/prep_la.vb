@@ -1,5 +1,7 @@
 ''' <summary>Labels: each builder takes the next free labels of its array, one per text.</summary>
 Module prep_la
+    ' The white card of the last p_l, its first label with no text: it shows a quantity.
+    Friend cartellino As Label
     Private ReadOnly allineamenti As ContentAlignment() = {ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight}
 
     ' The common body: bordo 0 none, 1 single, 2 sunken; allinea 0 left, 1 centre, 2 right.
@@ -19,7 +21,9 @@ Module prep_la
     ''' <summary>Labels on lt: heights, widths, texts, x, y, background colours, fonts, borders, alignments, text colours.</summary>
     Public Sub p_l(ByVal altezze As Object, ByVal larghezze As Object, ByVal testi As Object, ByVal xs As Object, ByVal ys As Object, ByVal sfondi As Object,
                    ByVal fonts As Object, ByVal bordi As Object, ByVal allinea As Object, ByVal scritte As Object)
+        Dim primo = If(usati.ContainsKey(lt), usati(lt), 1)
         etichette(lt, altezze, larghezze, testi, xs, ys, fonts, bordi, allinea, scritte, sfondi)
+        cartellino = lt(primo + Array.IndexOf(testi, ""))
     End Sub
 
     ''' <summary>Headings on l2_t: heights, widths, x, y, texts, font size, colours.</summary>
