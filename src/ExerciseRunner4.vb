@@ -341,7 +341,7 @@ Module ExerciseRunner4
                         End If
 
                     Case Is > 1
-                        attiva.att_operaz_2({"2", "5", "1"}, {2, 3, 4, 5, 3, 4, 5, 4, 3, 2}, {2, 2, 2, 2, 3, 3, 3, 4, 4, 4}, {7}, New Object() {"metti un trattino"}, {9}, 5, 5, 1)
+                        attiva.att_operaz_2({"1", "2", "4", "-", "6", "8", "=", "6", "5", "-"}, {2, 3, 4, 5, 3, 4, 5, 4, 3, 2}, {2, 2, 2, 2, 3, 3, 3, 4, 4, 4}, {7}, New Object() {"metti un trattino"}, {9}, 5, 5, 0)
 
                 End Select
 
@@ -459,7 +459,7 @@ Module ExerciseRunner4
                         End If
 
                     Case Is > 1
-                        attiva.att_operaz_2({"8", "7", "3"}, {4, 3, 2}, {4, 3, 2}, {0}, New Object() {"metti un trattino"}, {0}, 5, 5, 1)
+                        attiva.att_operaz_2({"8", "7", "3"}, {4, 3, 2}, {4, 4, 4}, {0}, New Object() {"metti un trattino"}, {0}, 5, 5, 1)
 
                 End Select
 

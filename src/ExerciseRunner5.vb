@@ -149,7 +149,7 @@ Module ExerciseRunner5
                             att_operaz_2({"1", "0", "0", "-", "7", "2", "=", "8", "2", "-"}, {2, 3, 4, 5, 3, 4, 5, 4, 3, 2}, {2, 2, 2, 2, 3, 3, 3, 4, 4, 4}, {7}, New Object() {"Metti un trattino"}, {9}, 6, 5, 0)
                         End If
                     Case Is > 1
-                        att_operaz_2({"1", "0", "0", "-", "7", "2", "=", "8", "2", "-"}, {2, 3, 4, 5, 3, 4, 5, 4, 3, 2}, {2, 2, 2, 2, 3, 3, 3, 4, 4, 4}, {7}, New Object() {"Scrivi il risultato"}, {9}, 6, 5, 0)
+                        att_operaz_2({"1", "0", "0", "-", "7", "2", "=", "8", "2", "-"}, {2, 3, 4, 5, 3, 4, 5, 4, 3, 2}, {2, 2, 2, 2, 3, 3, 3, 4, 4, 4}, {7}, New Object() {"Metti un trattino"}, {9}, 6, 5, 0)
                 End Select
             Case 4
                 Select Case sotto_es

@@ -9,9 +9,13 @@ Module att_risp
         Return v.Select(Function(c, i) If(segnato(c), i + 1, 0)).Where(Function(i) i > 0).ToArray()
     End Function
 
-    ''' <summary>Invio checks that exactly the choices at the given 1-based positions are ticked; 0 keeps those of the step's first call.</summary>
+    ''' <summary>
+    ''' Invio checks that exactly the choices at the given 1-based positions are ticked; 0 keeps
+    ''' those of the step's first call. With flag the first choice takes the cursor.
+    ''' </summary>
     Public Sub att_risposte_c(ByVal giuste As Object, ByVal flag As Object)
         If TypeOf giuste Is Array Then giuste_c = giuste
+        If flag = True Then scelte(0).Focus()
         Dim attese As Integer() = CType(giuste_c, IEnumerable).Cast(Of Integer).OrderBy(Function(i) i).ToArray()
         attiva.arma(Function() segnati(scelte, Function(c) c.Checked).SequenceEqual(attese))
     End Sub

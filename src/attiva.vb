@@ -140,7 +140,8 @@ Module attiva
     ''' <summary>
     ''' The pupil types car(k) in the cell at colonne(k), righe(k), one after the other;
     ''' MainForm.curs marks the cell expected next. inizio_ris is the index where the result
-    ''' starts (written in blue); testi(j) replaces the panel text after dopo(j) right entries.
+    ''' starts (written in blue); testi(j) replaces the panel text after dopo(j) right entries
+    ''' (never, where dopo(j) is 0).
     ''' The grid's size and result lines are p_operaz's. A call with zeros or no arguments goes
     ''' on with the same data.
     ''' </summary>
@@ -149,10 +150,7 @@ Module attiva
                           Optional ByVal col1 As Object = Nothing, Optional ByVal col2 As Object = Nothing, Optional ByVal num As Object = Nothing)
         If TypeOf car Is Array Then
             op_car = car : op_col = colonne : op_rig = righe : op_ris = inizio_ris : op_testi = testi : op_dopo = dopo
-            If sotto_es = 1 Then
-                op_fatti = 0
-                testi_dopo(0)
-            End If
+            If sotto_es = 1 Then op_fatti = 0
         End If
         op_attiva = True
         metti_cursore(op_col(op_fatti), op_rig(op_fatti))
@@ -165,7 +163,7 @@ Module attiva
         att_operaz(car, colonne, righe, inizio_ris, testi, dopo, col1, col2, num)
     End Sub
 
-    ' The step texts due after n right entries.
+    ' The step texts due after n right entries; a text due after 0 never shows.
     Private Sub testi_dopo(ByVal n As Integer)
         For j = 0 To op_testi.Length - 1
             If el(op_dopo, j) = n AndAlso op_testi(j) IsNot Nothing Then MainForm.cons.Text = op_testi(j)

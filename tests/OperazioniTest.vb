@@ -39,7 +39,6 @@ Public Class OperazioniTest
     Sub nell_unita_36_il_risultato_di_125x4_si_scrive_dalle_unita()
         apri(36)
         vai(1, 3)
-        Assert.Equal("Scrivi il risultato", schermo.MainForm.cons.Text)
         scrivi("005")
         Assert.Equal("500", celle(402).Text & celle(403).Text & celle(404).Text)
         Assert.Equal(4, ne)
