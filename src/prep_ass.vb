@@ -8,10 +8,20 @@ Module prep_ass
     Friend voci As New List(Of Control)
     Friend partenze As New Dictionary(Of Control, Point)
 
-    Private Sub nuova_associazione()
+    ' A new matching: its cards on l2_t, one under the other.
+    Private Sub nuove_carte(ByVal x As Integer, ByVal y As Integer, ByVal larghezza As Integer, ByVal altezza As Integer, ByVal passo As Integer,
+                            ByVal f As Font, ByVal testi As Object, ByVal colori As Object)
         carte.Clear()
         voci.Clear()
         partenze.Clear()
+        For i = 0 To testi.Length - 1
+            Dim carta = prossimo(l2_t)
+            mostra(carta, x, y + i * passo, larghezza, altezza, testi(i))
+            carta.Font = f
+            carta.BackColor = el(colori, i)
+            carta.BorderStyle = BorderStyle.FixedSingle
+            carte.Add(carta)
+        Next
     End Sub
 
     ''' <summary>
@@ -22,16 +32,8 @@ Module prep_ass
     Public Sub p_ass_vert_l2_12(ByVal x As Integer, ByVal y As Integer, ByVal larghezza As Integer, ByVal larghezza_voci As Integer, ByVal altezza As Integer,
                                 ByVal scarto As Integer, ByVal passo As Integer, ByVal dimensione As Integer, ByVal testi As Object, ByVal testi_voci As Object,
                                 ByVal colori As Object, ByVal colori_voci As Object)
-        nuova_associazione()
         Dim f = New Font("arial", dimensione * rst * 0.75F, FontStyle.Bold)
-        For i = 0 To testi.Length - 1
-            Dim carta = prossimo(l2_t)
-            mostra(carta, x, y + i * passo, larghezza, altezza, testi(i))
-            carta.Font = f
-            carta.BackColor = el(colori, i)
-            carta.BorderStyle = BorderStyle.FixedSingle
-            carte.Add(carta)
-        Next
+        nuove_carte(x, y, larghezza, altezza, passo, f, testi, colori)
         For i = 0 To testi_voci.Length - 1
             Dim voce = prossimo(l2_t)
             mostra(voce, x + scarto, y + i * passo, larghezza_voci, altezza, testi_voci(i))
@@ -50,15 +52,7 @@ Module prep_ass
     Public Sub p_ass_vert_im_11(ByVal x As Integer, ByVal y As Integer, ByVal larghezza As Integer, ByVal altezza As Integer, ByVal passo As Integer,
                                 ByVal scarto As Integer, ByVal lato As Integer, ByVal scala As Double, ByVal dimensione As Integer, ByVal testi As Object,
                                 ByVal immagini As Object, ByVal colori As Object)
-        nuova_associazione()
-        For i = 0 To testi.Length - 1
-            Dim carta = prossimo(l2_t)
-            mostra(carta, x, y + i * passo, larghezza, altezza, testi(i))
-            carta.Font = New Font("arial", dimensione * rst * 0.75F, FontStyle.Bold)
-            carta.BackColor = el(colori, i)
-            carta.TextAlign = ContentAlignment.TopCenter
-            carte.Add(carta)
-        Next
+        nuove_carte(x, y, larghezza, altezza, passo, New Font("arial", dimensione * rst * 0.75F, FontStyle.Bold), testi, colori)
         For i = 0 To immagini.Length - 1
             Dim figura = prossimo(pt)
             mostra(figura, x + scarto, y + i * passo, lato * scala, lato * scala, "")
