@@ -10,6 +10,7 @@ Module ScreenPreparer
         MainForm.tempo.Location = New Point(300 * rs, 100 * rsh)
         MainForm.rit.Visible = True
         MainForm.continua.Visible = True
+        attiva.errori_esercizio = 0
     End Sub
 
     ''' <summary>Lays out the unit screen and shows its first step.</summary>

@@ -43,6 +43,7 @@ Module attiva
     ''' <summary>The next exercise that has steps, or the menu after the last one.</summary>
     Private Sub prossimo_esercizio()
         controllo = Nothing
+        errori_esercizio = 0
         Do
             esercx += 1
         Loop While esercx <= ult_eserc AndAlso eserc(esercx) = 0
