@@ -37,11 +37,14 @@ Module ExerciseGenerator
         Return "ok"
     End Function
 
+    ''' <summary>The index of the next free element of a control array within this exercise.</summary>
+    Friend Function libero(ByVal v As Control()) As Integer
+        Return If(usati.ContainsKey(v), usati(v), 1)
+    End Function
+
     ''' <summary>The next free element of a control array within this exercise.</summary>
     Friend Function prossimo(Of T As Control)(ByVal v As T()) As T
-        Dim i = 1
-        usati.TryGetValue(v, i)
-        If i = 0 Then i = 1
+        Dim i = libero(v)
         usati(v) = i + 1
         Return v(i)
     End Function

@@ -29,7 +29,7 @@ Module att_risp
         If TypeOf giuste Is Array AndAlso giuste(0) <> 0 Then giuste_l1 = giuste
         Dim attese As Integer() = CType(giuste_l1, IEnumerable).Cast(Of Integer).OrderBy(Function(i) i).ToArray()
         cliccabili.Clear()
-        cliccabili.AddRange(l1_t.Skip(1).Take(usati(l1_t) - 1))
+        cliccabili.AddRange(l1_t.Skip(1).Take(libero(l1_t) - 1))
         For Each c In cliccabili
             RemoveHandler c.Click, AddressOf clic
             AddHandler c.Click, AddressOf clic

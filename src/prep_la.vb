@@ -21,7 +21,7 @@ Module prep_la
     ''' <summary>Labels on lt: heights, widths, texts, x, y, background colours, fonts, borders, alignments, text colours.</summary>
     Public Sub p_l(ByVal altezze As Object, ByVal larghezze As Object, ByVal testi As Object, ByVal xs As Object, ByVal ys As Object, ByVal sfondi As Object,
                    ByVal fonts As Object, ByVal bordi As Object, ByVal allinea As Object, ByVal scritte As Object)
-        Dim primo = If(usati.ContainsKey(lt), usati(lt), 1)
+        Dim primo = libero(lt)
         etichette(lt, altezze, larghezze, testi, xs, ys, fonts, bordi, allinea, scritte, sfondi)
         cartellino = lt(primo + Array.IndexOf(testi, ""))
     End Sub

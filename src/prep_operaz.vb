@@ -17,7 +17,7 @@ Module prep_operaz
         For r = 1 To righe
             For c = 1 To colonne
                 Dim cella As Label
-                If Not usati.ContainsKey(op_t) OrElse usati(op_t) < op_t.Length Then
+                If libero(op_t) < op_t.Length Then
                     cella = prossimo(op_t)
                 Else
                     cella = New Label
