@@ -10,26 +10,26 @@ Module prep_cons
     ''' </summary>
     Public Sub p_cons8(ByVal m_f As String, ByVal y As Integer, ByVal x_1 As Integer, ByVal x_2 As Integer, ByVal col As Integer,
                        ByVal se_al As Boolean, ByVal testo As String, ByVal tipo As Integer)
-        With MainForm.cons
-            .Text = If(tipo = 3, UCase(m_f), m_f)
-            .Font = New Font("arial", x_1 * rst * 0.75F, FontStyle.Bold)
-            .BackColor = colori(col Mod colori.Length)
-            .SetBounds(0, 0, 800 * rs, y * rsh)
-            .Visible = se_al
-        End With
-        With MainForm.spieg
-            .Text = testo
-            .Font = New Font("arial", x_2 * rst * 0.75F)
-            .SetBounds(570 * rs, (y + 5) * rsh, 225 * rs, 440 * rsh)
-            .Visible = se_al AndAlso testo <> ""
-        End With
+        MainForm.cons.Font = New Font("arial", x_1 * rst * 0.75F, FontStyle.Bold)
+        MainForm.cons.BackColor = colori(col Mod colori.Length)
+        MainForm.cons.SetBounds(0, 0, 800 * rs, y * rsh)
+        MainForm.spieg.Font = New Font("arial", x_2 * rst * 0.75F)
+        MainForm.spieg.SetBounds(570 * rs, (y + 5) * rsh, 225 * rs, 440 * rsh)
+        scrivi(m_f, testo, tipo, se_al)
+    End Sub
+
+    ' The instruction (in capitals with tipo 3) and the explanation, in the panel as it stands.
+    Private Sub scrivi(ByVal m_f As String, ByVal testo As String, ByVal tipo As Integer, ByVal se_al As Boolean)
+        MainForm.cons.Text = If(tipo = 3, UCase(m_f), m_f)
+        MainForm.cons.Visible = se_al
+        MainForm.spieg.Text = testo
+        MainForm.spieg.Visible = se_al AndAlso testo <> ""
         MainForm.messaggio.Text = ""
     End Sub
 
     ''' <summary>A new instruction and explanation in the panel as it stands.</summary>
     Public Sub p_cons3(ByVal m_f As String, ByVal testo As String, ByVal tipo As Integer)
-        p_cons8(m_f, MainForm.cons.Height / rsh, MainForm.cons.Font.Size / rst / 0.75F, MainForm.spieg.Font.Size / rst / 0.75F,
-                Array.IndexOf(colori, MainForm.cons.BackColor), True, testo, tipo)
+        scrivi(m_f, testo, tipo, True)
     End Sub
 
     ''' <summary>A new instruction in the panel; the explanation stays.</summary>
