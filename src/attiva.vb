@@ -281,12 +281,14 @@ Module attiva
 
     ' A click on small container n of numeri pours it into the big one; with a_goccia the
     ' click starts pouring by itself, one unit after the other, the white card showing the
-    ' amount, until capienza fills it. Full ends the step; Invio before that is wrong.
+    ' amount, until capienza fills it. Full ends the step; Invio before that is wrong and keeps
+    ' what was poured: a container once poured does not pour again.
     Private Sub arma_travaso(ByVal numeri As Integer(), ByVal capienza As Integer, ByVal a_goccia As Boolean)
         If sotto_es = 1 Then versato = 0
         pieno = capienza
         versabili.Clear()
         For Each n In numeri
+            If Not recipienti(n - 1)(1).Visible Then Continue For
             For Each pezzo In recipienti(n - 1)
                 versabili(pezzo) = If(a_goccia, 0, 1)
                 RemoveHandler pezzo.Click, AddressOf versa

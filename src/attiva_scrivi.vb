@@ -50,9 +50,10 @@ Module attiva_scrivi
         Return Trim(s)
     End Function
 
-    ' The text of a sentence with the answer typed in place of the dots before its ending.
+    ' The text of a sentence with the answer typed in place of the dots before its ending; the
+    ' ending stands by its length for the sentence's own last characters.
     Private Function al_posto_dei_punti(ByVal testo As String, ByVal risposta As String, ByVal finale As String, ByVal punti As Integer) As String
-        Return Left(testo, Len(testo) - Len(finale) - punti) & risposta & finale
+        Return Left(testo, Len(testo) - Len(finale) - punti) & risposta & Right(testo, Len(finale))
     End Function
 
     ''' <summary>The answer is typed after the text already in tt(n), the expression box.</summary>

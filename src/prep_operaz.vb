@@ -5,15 +5,18 @@ Module prep_operaz
     Private x0, y0, lato_x, lato_y As Integer
 
     ''' <summary>
-    ''' The grid of colonne x righe squares (op_t first) at x, y, each lato_x by lato_y; the
-    ''' given symbols in their columns and rows; n_linee result lines, line k over row
-    ''' riga_ris(k) from column da_col(k) to a_col(k); dimensione is the font size.
+    ''' The grid of colonne x righe squares (from op_t(1) again) at x, y, each lato_x by
+    ''' lato_y; the given symbols in their columns and rows; n_linee result lines (from
+    ''' lin_t(1) again), line k over row riga_ris(k) from column da_col(k) to a_col(k);
+    ''' dimensione is the font size.
     ''' </summary>
     Public Sub p_operaz(ByVal x As Integer, ByVal y As Integer, ByVal larghezza As Integer, ByVal altezza As Integer, ByVal colonne As Integer, ByVal righe As Integer,
                         ByVal simboli As Object, ByVal col As Object, ByVal rig As Object, ByVal da_col As Object, ByVal riga_ris As Object, ByVal a_col As Object,
                         ByVal dimensione As Integer, ByVal n_linee As Integer)
         x0 = x : y0 = y : lato_x = larghezza : lato_y = altezza
         celle.Clear()
+        usati.Remove(op_t)
+        usati.Remove(lin_t)
         For r = 1 To righe
             For c = 1 To colonne
                 Dim cella As Label

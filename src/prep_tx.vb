@@ -49,9 +49,10 @@ Module prep_tx
         caselle(tt, altezze, larghezze, xs, ys, testi, fonts, colori, Nothing)
     End Sub
 
-    ''' <summary>The white cards on t2_t: widths, heights, x, y, colours, texts, font size.</summary>
+    ''' <summary>The white cards on t2_t, one for each y: widths, heights, x, y, colours, texts, font size.</summary>
     Public Sub p_t2_7(ByVal larghezze As Object, ByVal altezze As Object, ByVal xs As Object, ByVal ys As Object, ByVal colori As Object, ByVal testi As Object, ByVal dimensione As Integer)
-        caselle(t2_t, altezze, larghezze, xs, ys, testi, carattere(dimensione), colori, Nothing)
+        Dim testi_carte = Enumerable.Range(0, ys.Length).Select(Function(i) el(testi, i)).ToArray()
+        caselle(t2_t, altezze, larghezze, xs, ys, testi_carte, carattere(dimensione), colori, Nothing)
     End Sub
 
     ''' <summary>Text boxes on tt: heights, widths, texts, x, y, text colours, background colours, fonts.</summary>

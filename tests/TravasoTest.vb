@@ -14,6 +14,7 @@ Public Class TravasoTest
         Next
         continua()
         Assert.Equal(2, sotto_es)
+        clicca(recipienti(0)(0))
         Assert.Equal(1, ne)
         clicca(recipienti(9)(1))
         Assert.Equal(2, ne)

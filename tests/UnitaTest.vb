@@ -18,6 +18,13 @@ Public Class UnitaTest
         puntini(tt(2), "6")
         continua()
         viene_il_secondo_esercizio()
+        vai(3)
+        continua()
+        scrivi(t2_t(1), "27x5")
+        griglia("531")
+        scrivi(t2_t(2), "135x4")
+        griglia("045")
+        Assert.DoesNotContain(celle.Values, Function(c) c.Visible)
     End Sub
 
     <Fact>
@@ -113,6 +120,7 @@ Public Class UnitaTest
         continua()
         scrivi(t2_t(1), "85x4")
         griglia("043")
+        Assert.True(t2_t(2).Visible)
         scrivi(t2_t(2), "340dl=34l")
         sbagliato(Sub() puntini(tt(1), "350"))
         puntini(tt(1), "340")
@@ -144,6 +152,12 @@ Public Class UnitaTest
         righe({tt(6)}, "51x42=")
         righe({tt(12), tt(14), tt(16)}, "45x(30+3)=", "28x(20+6)=", "53x(40+2)=")
         viene_il_secondo_esercizio()
+        righe({tt(4), tt(6), tt(8)}, "38x(40+2)=", "63x(30+4)=", "51x(60+2)=")
+        For Each r In {"38x2", "63x30", "51x2"}.Select(Function(t, k) New With {.c = tt(10 + k), t})
+            r.c.Text = Replace(r.c.Text, "..", r.t)
+        Next
+        continua()
+        Assert.Contains("finito", schermo.MainForm.cons.Text)
     End Sub
 
     <Fact>
