@@ -4,11 +4,15 @@
 ''' is put back as it was before the pupil typed.
 ''' </summary>
 Module attiva_scrivi
-    ''' <summary>One box to check: its text before typing and the texts it is accepted with.</summary>
+    '''
+    ''' One box to check: its text before typing and the texts it is accepted with; in a row or a
+    ''' sentence, the answers alone, with the row's text before and after the answer's place.
+    '''
     Friend Class attesa
         Public casella As TextBox
         Public base As String
         Public accettate As String()
+        Public davanti, dietro As String
     End Class
 
     ' What the step's first call armed, for the later calls that pass 0 or Nothing.
@@ -25,8 +29,8 @@ Module attiva_scrivi
         attiva.arma(Function()
                         Dim giuste = True
                         For Each at In lista
-                            Dim scritto = forma(at.casella.Text)
-                            If Not at.accettate.Any(Function(s) forma(s) = scritto) Then
+                            Dim scritto = If(at.davanti Is Nothing, at.casella.Text, risposta_in(at))
+                            If scritto Is Nothing OrElse Not at.accettate.Any(Function(s) forma(s) = forma(scritto)) Then
                                 at.casella.Text = at.base
                                 giuste = False
                             End If
@@ -50,16 +54,30 @@ Module attiva_scrivi
         Return Trim(s)
     End Function
 
-    ' The text of a sentence with the answer typed in place of the dots before its ending; the
-    ' ending stands by its length for the sentence's own last characters.
-    Private Function al_posto_dei_punti(ByVal testo As String, ByVal risposta As String, ByVal finale As String, ByVal punti As Integer) As String
-        Return Left(testo, Len(testo) - Len(finale) - punti) & risposta & Right(testo, Len(finale))
+    ' A row or sentence whose answer is typed at its end or, with finale and punti, in place of
+    ' the dots before its ending; the ending stands by its length for the row's own last
+    ' characters.
+    Private Function riga(ByVal casella As TextBox, ByVal risposta As Object, Optional ByVal finale As String = "", Optional ByVal punti As Integer = 0) As attesa
+        Dim at = attesa_di(casella, risposta)
+        at.davanti = Left(at.base, Len(at.base) - Len(finale) - punti)
+        at.dietro = Right(at.base, Len(finale))
+        Return at
+    End Function
+
+    ' The answer typed in a row: what stands between the row's own text before and after it,
+    ' the spaces around it and the dots left in its place not counting; Nothing where the
+    ' rest of the row was changed.
+    Private Function risposta_in(ByVal at As attesa) As String
+        Dim davanti = RTrim(at.davanti), dietro = at.dietro.Trim(" "c, "."c)
+        Dim testo = at.casella.Text.TrimEnd(" "c, "."c)
+        If Len(testo) < Len(davanti) + Len(dietro) OrElse Not testo.StartsWith(davanti) OrElse Not testo.EndsWith(dietro) Then Return Nothing
+        Return Mid(testo, Len(davanti) + 1, Len(testo) - Len(davanti) - Len(dietro)).Trim(" "c, "."c)
     End Function
 
     ''' <summary>The answer is typed after the text already in tt(n), the expression box.</summary>
     Public Sub att_scrivi_etich_t_3b(ByVal risposta As Object, ByVal n As Integer, ByVal flag As Boolean)
         Dim c = tt(n)
-        arma_caselle(New List(Of attesa) From {attesa_di(c, c.Text & risposta)}, AddressOf uguale, flag)
+        arma_caselle(New List(Of attesa) From {riga(c, risposta)}, AddressOf uguale, flag)
     End Sub
 
     ''' <summary>One of the accepted forms is typed into the white card t2_t(n).</summary>
@@ -90,9 +108,9 @@ Module attiva_scrivi
             For k = 0 To risposte.Length - 1
                 Dim c As TextBox = caselle(righe(k))
                 If finali Is Nothing Then
-                    lista.Add(attesa_di(c, c.Text & risposte(k)))
+                    lista.Add(riga(c, risposte(k)))
                 Else
-                    lista.Add(attesa_di(c, al_posto_dei_punti(c.Text, risposte(k), finali(k), punti(k))))
+                    lista.Add(riga(c, risposte(k), finali(k), punti(k)))
                 End If
             Next
             arma_caselle(lista, forma, flag)
@@ -122,7 +140,7 @@ Module attiva_scrivi
 
     ''' <summary>The answer is typed in place of the dots before the ending of a sentence.</summary>
     Friend Sub scrivi_al_posto_dei_punti(ByVal risposta As String, ByVal casella As TextBox, ByVal finale As String, ByVal punti As Integer, ByVal cursore As Boolean)
-        arma_caselle(New List(Of attesa) From {attesa_di(casella, al_posto_dei_punti(casella.Text, risposta, finale, punti))}, AddressOf uguale, cursore)
+        arma_caselle(New List(Of attesa) From {riga(casella, risposta, finale, punti)}, AddressOf uguale, cursore)
         casella.SelectionStart = Len(casella.Text) - Len(finale) - punti
         casella.SelectionLength = punti
     End Sub
