@@ -6,7 +6,9 @@ Module ScreenPreparer
         MainForm.rit.SetBounds(700 * rs, 555 * rsh, 90 * rs, 30 * rsh)
         MainForm.continua.SetBounds(590 * rs, 555 * rsh, 100 * rs, 30 * rsh)
         MainForm.conta_es.Location = New Point(560 * rs, 562 * rsh)
-        MainForm.messaggio.Location = New Point(10 * rs, 562 * rsh)
+        ' The mistake message stands under the explanation, in the right column where no unit
+        ' puts its boxes.
+        MainForm.messaggio.SetBounds(570 * rs, 490 * rsh, 225 * rs, 60 * rsh)
         MainForm.tempo.Location = New Point(300 * rs, 100 * rsh)
         MainForm.rit.Visible = True
         MainForm.continua.Visible = True

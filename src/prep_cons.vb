@@ -14,7 +14,7 @@ Module prep_cons
         MainForm.cons.BackColor = colori(col Mod colori.Length)
         MainForm.cons.SetBounds(0, 0, 800 * rs, y * rsh)
         MainForm.spieg.Font = New Font("arial", x_2 * rst * 0.75F)
-        MainForm.spieg.SetBounds(570 * rs, (y + 5) * rsh, 225 * rs, 440 * rsh)
+        MainForm.spieg.SetBounds(570 * rs, (y + 5) * rsh, 225 * rs, (480 - y) * rsh)
         scrivi(m_f, testo, tipo, se_al)
     End Sub
 

@@ -5,8 +5,8 @@ Module prep_testo
     Public Sub prep_testi()
         spieg_cal_vel = "Scrivi il risultato di ogni operazione nella casella accanto. Passa da una casella all'altra con il tasto 'Tab' o con il mouse. " &
             "Quando hai finito premi 'Invio'. Devi finire prima che il tempo scada, altrimenti ricominci."
-        spieg_operaz = "Esegui l'operazione sul quadrettato: scrivi una cifra alla volta nella casella indicata dal cursore rosso, " &
-            "cominciando dalle unità. Se la cifra è giusta il cursore passa alla casella seguente; se è sbagliata riprova."
+        spieg_operaz = "Esegui l'operazione sul quadrettato: scrivi un carattere alla volta nella casella indicata dal cursore rosso. " &
+            "Se il carattere è giusto il cursore passa alla casella seguente; se è sbagliato riprova."
         spieg_scrivi_tab_t_3 = "Scrivi la risposta in fondo a ogni riga della tabella, dopo il testo già scritto. " &
             "Passa da una riga all'altra con il mouse o con il tasto 'Tab'. Alla fine premi 'Invio'."
         spieg_scrivi_tab_mezzo_t_6 = "In ogni riga, al posto dei puntini, scrivi il numero che manca. " &
