@@ -53,17 +53,12 @@ Public Class RisposteScritteTest
 
     <Fact>
     Sub gli_spazi_intorno_alla_risposta_e_i_puntini_lasciati_non_contano()
-        apri(36)
-        vai(1, 5)
-        tt(1).Text = Replace(tt(1).Text, ".......", "....... 500")
-        continua()
-        Assert.Equal(6, ne)
         apri(19)
         vai(1, 2)
-        For Each r In {"decalitro", "10", "20", "40"}.Select(Function(t, k) New With {.c = tt(k + 1), t})
-            r.c.Text = RTrim(r.c.Text) & r.t
+        For k = 1 To 4
+            tt(k).Text = RTrim(tt(k).Text)
         Next
-        continua()
+        righe(tt.Skip(1), "decalitro", "10", "20", "40")
         Assert.Contains("finito", schermo.MainForm.cons.Text)
         vai(2)
         For Each r In {"30", "80", "100", "110", "120", "170", "250"}.Select(Function(t, k) New With {.c = tt(k + 2), t})
@@ -71,5 +66,10 @@ Public Class RisposteScritteTest
         Next
         continua()
         Assert.Equal(2, ne)
+        apri(36)
+        vai(1, 5)
+        tt(1).Text = Replace(tt(1).Text, ".......", "....... 500")
+        continua()
+        Assert.Equal(6, ne)
     End Sub
 End Class
