@@ -4,10 +4,10 @@
 ''' is put back as it was before the pupil typed.
 ''' </summary>
 Module attiva_scrivi
-    '''
+    ''' <summary>
     ''' One box to check: its text before typing and the texts it is accepted with; in a row or a
     ''' sentence, the answers alone, with the row's text before and after the answer's place.
-    '''
+    ''' </summary>
     Friend Class attesa
         Public casella As TextBox
         Public base As String
