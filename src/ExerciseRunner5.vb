@@ -64,8 +64,8 @@ Module ExerciseRunner5
                     Case 1
                         If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
                             ' Clears the worked grid from step 3 before the answer step. op_t
-                            ' needs indices 1 to 30 and lin_t needs 1 to 10.
-                            For a = 1 To 30
+                            ' needs indices 1 to 35 (7 columns by 5 rows) and lin_t needs 1 to 10.
+                            For a = 1 To 35
                                 op_t(a).visible = False
                             Next
                             For a = 1 To 10

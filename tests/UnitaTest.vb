@@ -63,6 +63,7 @@ Public Class UnitaTest
         scrivi(t2_t(1), "154x8")
         sbagliato(Sub() griglia("3"))
         griglia("2321")
+        Assert.Equal(0, visibili(op_t))
         puntini(tt(1), "1232")
         continua()
         viene_il_secondo_esercizio()
