@@ -49,7 +49,10 @@ Module ExerciseGenerator
         Return v(i)
     End Function
 
-    ''' <summary>Hides and releases the exercise's controls; each array is numbered from 1 again.</summary>
+    ''' <summary>
+    ''' Hides and releases the exercise's controls and puts back what the builders set, so
+    ''' each array is numbered from 1 again and the next exercise finds them as at the start.
+    ''' </summary>
     Public Sub scarica_es()
         For Each v As Control() In New Object() {ct, lt, l1_t, l2_t, l3_t, tt, t1_t, t2_t, t3_t, t4_t, t5_t, t6_t, t7_t, t8_t,
                                                  pt, p1_t, p2_t, p3_t, pat, op_t, lin_t, elliss_t, st, s1_t, sch_ar}
@@ -61,10 +64,14 @@ Module ExerciseGenerator
                 c.ResetBackColor()
                 c.ResetForeColor()
                 c.ResetFont()
-                If TypeOf c Is PictureBox Then CType(c, PictureBox).Image = Nothing
+                If TypeOf c Is PictureBox Then CType(c, PictureBox).Image = Nothing : CType(c, PictureBox).BorderStyle = BorderStyle.None
                 If TypeOf c Is TextBox Then CType(c, TextBox).ReadOnly = False
+                If TypeOf c Is Label Then CType(c, Label).TextAlign = ContentAlignment.TopLeft : CType(c, Label).BorderStyle = BorderStyle.None
             Next
         Next
+        ' Under Mono, disposing the control that has the focus takes the keys with it, and
+        ' Invio would reach no check: Continua takes the focus first.
+        If extra.Contains(MainForm.ActiveControl) Then MainForm.continua.Focus()
         For Each c In extra
             MainForm.Controls.Remove(c)
             c.Dispose()

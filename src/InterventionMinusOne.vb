@@ -9,6 +9,7 @@ Module InterventionMinusOne
         ExerciseGenerator.scarica_tutto()
         MainForm.rit.Visible = False
         MainForm.continua.Visible = False
+        MainForm.messaggio.Visible = False
         MainForm.conta_es.Text = ""
         For i = 1 To unita.Length
             Dim b = ct(i)

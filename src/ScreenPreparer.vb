@@ -1,6 +1,6 @@
 ''' <summary>Lays out the unit screen and the timed-table prompts.</summary>
 Module ScreenPreparer
-    ''' <summary>The unit screen: the menu goes, rit, Continua and the counter show.</summary>
+    ''' <summary>The unit screen: the menu goes, rit, Continua, the counter and the mistake message show.</summary>
     Public Sub p_schermo()
         scarica_tutto()
         MainForm.rit.SetBounds(700 * rs, 555 * rsh, 90 * rs, 30 * rsh)
@@ -12,6 +12,7 @@ Module ScreenPreparer
         MainForm.tempo.Location = New Point(300 * rs, 100 * rsh)
         MainForm.rit.Visible = True
         MainForm.continua.Visible = True
+        MainForm.messaggio.Visible = True
         attiva.errori_esercizio = 0
     End Sub
 
