@@ -684,7 +684,7 @@ Module ExerciseModule2
                             Dim dox1 = "Esegui queste espressioni da solo ricordando di risolvere prima le operazioni dentro le parentesi e poi quella che rimane (la prima espressione è già svolta come esempio)."
                             Dim dox03 = spieg_scrivi_tab_t_3 'impostare 1 e spiegazione. Ricorda:1. spiegazione, 2. testo normale, 3. testo UCASE.
                             p_cons8(dox1, 110, 12, 12, 5, True, dox03, 1) 'scrive tutto ciò che c'è dentro l' ''oggetto cons''.
-                            p_t_7({40}, {400}, calc_posx(100, 68, 8, 1), calc_posy(120, 55, 8, 1), {"(5x2)+(3+3)=10+9=19", "(5x3)+(5x2)=", "(3+2)x(5+3)=", "(4x5)+(10x2)=", "(4x6):(6-2)=", "(10x3)+(10x5)=", "(10x5)-(5x4)=", "(5x8)+(5x4)="}, 18, {Color.Yellow})
+                            p_t_7({40}, {400}, calc_posx(100, 68, 8, 1), calc_posy(120, 55, 8, 1), {"(5x2)+(3x3)=10+9=19", "(5x3)+(5x2)=", "(3+2)x(5+3)=", "(4x5)+(10x2)=", "(4x6):(6-2)=", "(10x3)+(10x5)=", "(10x5)-(5x4)=", "(5x8)+(5x4)="}, 18, {Color.Yellow})
                             ' The answers again cover rows 2 to 8. For example, "(3+2)x(5+3)="
                             ' expects "5x8=40" and "(4x6):(6-2)=" expects "24:4=6".
                             att_scrivi_tab_ucase_t_3({"15+10=25", "5x8=40", "20+20=40", "24:4=6", "30+50=80", "50-20=30", "40+20=60"}, {2, 3, 4, 5, 6, 7, 8}, tt, True)

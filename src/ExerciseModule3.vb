@@ -49,17 +49,17 @@ Module ExerciseModule3
                         Dim quattordici = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If uno = "inizio" Then
                             p_cons8("Ricordando che un litro è uguale a 10 decilitri completa le seguenti equivalenze. (La prima è già risolta.)", 90, 16, 12, 8, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 1)
-                            Dim int1 As Object = "1  dal   equivale  a 10 dl"
-                            Dim int2 As Object = "3  dal equivalgono a .. dl"
-                            Dim int3 As Object = "8  dal equivalgono a .. dl"
-                            Dim int4 As Object = "10 dal equivalgono a .. dl"
-                            Dim int5 As Object = "11 dal equivalgono a .. dl"
+                            Dim int1 As Object = "1  l   equivale  a 10 dl"
+                            Dim int2 As Object = "3  l equivalgono a .. dl"
+                            Dim int3 As Object = "8  l equivalgono a .. dl"
+                            Dim int4 As Object = "10 l equivalgono a .. dl"
+                            Dim int5 As Object = "11 l equivalgono a .. dl"
                             ' The spacing in these rows only lines up because the table uses
                             ' Courier New, which is a monospaced font. Changing the font or the
                             ' padding breaks the alignment.
-                            Dim int6 As Object = "12 dal      =        .. dl"
-                            Dim int7 As Object = "17 dal      =        .. dl"
-                            Dim int8 As Object = "25 dal      =        .. dl"
+                            Dim int6 As Object = "12 l      =        .. dl"
+                            Dim int7 As Object = "17 l      =        .. dl"
+                            Dim int8 As Object = "25 l      =        .. dl"
                             p_t({30}, {450}, {int1, int2, int3, int4, int5, int6, int7, int8}, calc_posx(50, 68, 8, 1), calc_posy(100, 45, 8, 1), {Color.Yellow}, {Color.Black}, {New Font("courier new", 16 * rsh, FontStyle.Bold)})
                             ' Row 1 is already solved, so the answers start at row 2. Each answer
                             ' is the row's quantity times 10, for example row 8: 25 × 10 = 250.

@@ -54,7 +54,7 @@ Module ExerciseModule4
                                 ' The 4 goes on row 3 under the units in column 4, with "=" in
                                 ' column 5.
                                 p_operaz(300, 300, 30, 30, 6, 5, {"1", "2", "5", "x", "4", "="}, {2, 3, 4, 5, 4, 5},
-                                         {2, 2, 2, 2, 3, 3}, {2}, {4}, {3}, 18, 1)
+                                         {2, 2, 2, 2, 3, 3}, {2}, {4}, {4}, 18, 1)
                                 ' The digits of 125 x 4 = 500 are expected right to left, units
                                 ' first: "0" in column 4, "0" in column 3, then "5" in column 2,
                                 ' all on row 4. This must stay equal to the call under sotto_es >

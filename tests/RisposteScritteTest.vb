@@ -36,7 +36,7 @@ Public Class RisposteScritteTest
         continua()
         Assert.Equal(2, sotto_es)
         Assert.Equal(prima, tt(3).Text)
-        Assert.Equal("3  dal equivalgono a 30 dl", tt(2).Text)
+        Assert.Equal("3  l equivalgono a 30 dl", tt(2).Text)
         tt(3).Text = Replace(tt(3).Text, "..", "80")
         continua()
         Assert.Equal(2, ne)
