@@ -59,11 +59,11 @@ Module ExerciseModule4
                                 ' first: "0" in column 4, "0" in column 3, then "5" in column 2,
                                 ' all on row 4. This must stay equal to the call under sotto_es >
                                 ' 1.
-                                att_operaz_2({"0", "0", "5"}, {4, 3, 2}, {4, 4, 4}, {6},
+                                att_operaz_2({"0", "0", "5"}, {4, 3, 2}, {4, 4, 4}, {0},
                                              New Object() {"Scrivi il risultato"}, {0}, 6, 5, 1)
                         End Select
                     Case > 1
-                        att_operaz_2({"0", "0", "5"}, {4, 3, 2}, {4, 4, 4}, {6},
+                        att_operaz_2({"0", "0", "5"}, {4, 3, 2}, {4, 4, 4}, {0},
                                      New Object() {"Scrivi il risultato"}, {0}, 6, 5, 1)
                 End Select
             Case 4

@@ -291,7 +291,7 @@ Module ExerciseRunner10
                                 Dim matx2 = {"0", "0", "2"}
                                 Dim ria2 = {4, 3, 2}
                                 Dim rig2 = {4, 4, 4}
-                                Dim mat_pt_err_x() As Integer = {6}
+                                Dim mat_pt_err_x() As Integer = {0}
                                 Dim mat_pt_err_y(0) As Object
                                 Dim mat_pt_err_z(0) As Integer
                                 mat_pt_err_y(0) = "Scrivi il risultato"

@@ -233,7 +233,7 @@ Module ExerciseRunner5
                             att_operaz_2({"1", "2", "4"}, {4, 3, 2}, {4, 4, 4}, {0}, New Object() {"Metti un trattino"}, {0}, 6, 5, 1)
                         End If
                     Case Is > 1
-                        att_operaz_2({"1", "2", "4"}, {4, 3, 2}, {4, 4, 4}, {0}, New Object() {"Metti un trattino"}, {0}, 6, 5, 0)
+                        att_operaz_2({"1", "2", "4"}, {4, 3, 2}, {4, 4, 4}, {0}, New Object() {"Metti un trattino"}, {0}, 6, 5, 1)
                 End Select
             Case 4
                 Select Case sotto_es

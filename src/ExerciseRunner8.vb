@@ -220,7 +220,7 @@ Module ExerciseRunner8
                         End If
                     Case > 1
                         att_operaz_2({"5", "2", "-", "2", "5", "=", "7", "2"}, {2, 3, 4, 2, 3, 4, 3, 2}, {2, 2, 2, 3, 3, 3, 4, 4}, {6},
-                            New Object() {"Scrivi il risultato"}, {0}, 0, 5, 0)
+                            New Object() {"Scrivi il risultato"}, {0}, 5, 5, 0)
                 End Select
             Case 4
                 Select Case sotto_es
