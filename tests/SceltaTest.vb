@@ -61,4 +61,16 @@ Public Class SceltaTest
         continua()
         Assert.Contains("finito", schermo.MainForm.cons.Text)
     End Sub
+
+    <Fact>
+    Sub dopo_un_errore_gli_abbinamenti_dell_unita_39_tengono_la_loro_chiave()
+        apri(39)
+        For Each es In {New With {.n = 5, .chiave = {2, 3, 1, 4}}, New With {.n = 6, .chiave = {3, 2, 4, 1}}}
+            vai(es.n)
+            accosta(4, 3, 2, 1)
+            Assert.Equal(2, sotto_es)
+            accosta(es.chiave)
+            Assert.Contains("finito", schermo.MainForm.cons.Text)
+        Next
+    End Sub
 End Class
