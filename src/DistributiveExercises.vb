@@ -329,13 +329,12 @@ Module DistributiveExercises
     ' ##############################################################################################################################
     ' questa routine richiama quelle che dichiarano gli schermi e cominciano l'intervento
     Public Sub inizio()
-        Dim creato As Boolean = True
         ' With rit hidden the screens come from p_schermo. With rit visible, n_intervento is reset
         ' to 0 and scarica_tutto runs before ritorno calls the current exercise.
         If MainForm.rit.Visible = False Then 'se rit è nascosto
             p_schermo()
         Else 'se rit è visibile
-            If MainForm.rit.Visible = creato Then
+            If MainForm.rit.Visible = True Then
                 n_intervento = 0
                 scarica_tutto()
                 Call ritorno()

@@ -299,14 +299,10 @@ Module ExerciseModule4
     Private Sub esercizio12()
     End Sub
     Public Sub inizio()
-
-        ' ss reads its own default of False, so it always starts as True. The first branch
-        ' therefore runs when rit is hidden, and the second when it is visible.
-        Dim ss As Boolean = Not ss
         Select Case MainForm.rit.Visible
-            Case Not ss
+            Case False
                 p_schermo()
-            Case ss
+            Case True
                 ' The intervention number is cleared before everything is unloaded and the current
                 ' exercise is drawn again.
                 n_intervento = 0

@@ -156,13 +156,10 @@ Module ExerciseRunner3
     End Sub
 
     Sub inizio()
-        Dim n_segmenti As Boolean = True
-        Dim Visible As Boolean = MainForm.rit.Visible
-        If Visible = False Then
+        If MainForm.rit.Visible = False Then
             Call p_schermo()
         Else
-            ' n_segmenti is always True, so this test holds whenever rit is visible.
-            If Visible = n_segmenti Then
+            If MainForm.rit.Visible = True Then
                 n_intervento = 0
                 scarica_tutto()
                 Call ritorno()

@@ -371,15 +371,13 @@ Module ExerciseRunner5
     ''' rit is visible.
     ''' </summary>
     Public Sub inizio()
-        Dim a As Boolean = True
         Select Case MainForm.rit.Visible
-            ' The Boolean Visible is compared with 0, so this branch takes False and the next Case
-            ' takes True through the local a. When hidden, the screen is built with p_schermo.
-            ' When shown, the intervention counter is reset, everything is unloaded and the
-            ' current step is redrawn through ritorno.
-            Case 0 'è falso
+            ' When hidden, the screen is built with p_schermo. When shown, the intervention
+            ' counter is reset, everything is unloaded and the current step is redrawn through
+            ' ritorno.
+            Case False
                 p_schermo()
-            Case a
+            Case True
                 n_intervento = 0
                 scarica_tutto()
                 ritorno()
