@@ -9,7 +9,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
                         Dim uno = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        Dim quattro = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Dim quattordici = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If uno = "inizio" Then
                             p_cons8("La bottiglia ha la capacità di un litro. Versa il contenuto dei bicchieri nella bottiglia facendo clic sui bicchieri.", 100, 14, 12, 0, True, "", 3)
                             p_recip1_bott(90, 330, 50, 3, Color.Black)

@@ -200,20 +200,20 @@ Module ExerciseRunner2
                         Dim t = "Scrivi vicino ad ogni simbolo il nome dell'unità di misura che rappresenta."
                         prep_cons.p_cons8(t, 95, 16, 12, 7, True, prep_testo.spieg_scrivi_tab_t_3, 1)
 
-                        Dim st, vr
-                        st = {48}
-                        vr = {300}
+                        Dim altezze, larghezze
+                        altezze = {48}
+                        larghezze = {300}
 
                         Dim xs = ExerciseGenerator.calc_posx(130, 68, 4, 1)
                         Dim ys = ExerciseGenerator.calc_posy(150, 100, 4, 1)
                         Dim co = {Color.Yellow}
-                        Dim pt = {"  l = ", " dl = ", " cl = ", " ml = "}
-                        p_t_7(st, vr, xs, ys, pt, 24, co)
+                        Dim simboli = {"  l = ", " dl = ", " cl = ", " ml = "}
+                        p_t_7(altezze, larghezze, xs, ys, simboli, 24, co)
 
                         Dim tx, fis
                         tx = {"litro", "decilitro", "centilitro", "millilitro"}
-                        ' tx lists the names in the same order as the symbols in pt, so entry i is
-                        ' the answer for row i.
+                        ' tx lists the names in the same order as the symbols in simboli, so entry
+                        ' i is the answer for row i.
                         fis = {1, 2, 3, 4}
                         att_scrivi_tab_t_3(tx, fis, tt, True)
                     End If

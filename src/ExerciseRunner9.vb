@@ -6,8 +6,8 @@ Friend Module ExerciseRunner9
                 ' leaves the screen as it is.
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     Dim testo_es As String = "Osserva queste strisce delle quali è colorata solo una parte. Leggi le scritte sotto le prime 3 strisce e completa le altre con la parola che manca. Dopo aver inserito la parola premere 'Invio'"
-                    Dim risposta As String = ""
-                    prep_cons.p_cons8(testo_es, 100, 14, 12, 0, True, risposta, 1)
+                    Dim spiegazione As String = ""
+                    prep_cons.p_cons8(testo_es, 100, 14, 12, 0, True, spiegazione, 1)
                     Dim x_min As Integer = 1
                     Dim y_min As Integer = 115
                     Dim x_gen As Integer = 6
@@ -19,19 +19,19 @@ Friend Module ExerciseRunner9
                     Dim col_trasp As Color = Color.White
                     Dim col_colorato As Color = Color.Magenta
                     prep_fraz.p_strisce_fraz(x_min, y_min, x_gen, lato_y, lato_x, lato_orizz, num_divis, num_colorate, col_trasp, col_colorato)
-                    Dim metà As String = "questa striscia è divisa in due parti uguali, quindi è colorata per una metà."
-                    Dim terzi As String = "questa striscia è divisa in tre parti uguali, quindi è colorata per un terzo."
-                    Dim quarti As String = "questa striscia è divisa in quattro parti uguali, quindi è colorata per un quarto."
-                    Dim quinti As String = "questa striscia è divisa in tre parti uguali, quindi è colorata per un ..."
-                    Dim sesti As String = "questa striscia è divisa in quattro parti uguali, quindi è colorata per un ..."
-                    Dim settimi As String = "questa striscia è divisa in cinque parti uguali, quindi è colorata per un ..."
+                    Dim frase1 As String = "questa striscia è divisa in due parti uguali, quindi è colorata per una metà."
+                    Dim frase2 As String = "questa striscia è divisa in tre parti uguali, quindi è colorata per un terzo."
+                    Dim frase3 As String = "questa striscia è divisa in quattro parti uguali, quindi è colorata per un quarto."
+                    Dim frase4 As String = "questa striscia è divisa in tre parti uguali, quindi è colorata per un ..."
+                    Dim frase5 As String = "questa striscia è divisa in quattro parti uguali, quindi è colorata per un ..."
+                    Dim frase6 As String = "questa striscia è divisa in cinque parti uguali, quindi è colorata per un ..."
                     Dim minimo_larghezza() As Integer = {558}
                     Dim minimo_altezza() As Integer = {25}
                     Dim cx = calc_posx(1, 68, 6, 1)
                     Dim cy = calc_posy(160, 80, 6, 1)
                     ' Only the order counts: entry i is the sentence under strip i. Its
                     ' wording must agree with num_divis and num_colorate at that index.
-                    Dim testi() = {metà, terzi, quarti, quinti, sesti, settimi}
+                    Dim testi() = {frase1, frase2, frase3, frase4, frase5, frase6}
                     Dim font() As Font = {New Font("arial", 10 * rsh, FontStyle.Bold)}
                     Dim colS() As Color = {Color.Yellow}
                     Dim ColSfondo() As Color = {Color.Black}
@@ -44,10 +44,10 @@ Friend Module ExerciseRunner9
                     ' Strips 1 to 3 already carry complete sentences, so only strips 4 to 6
                     ' get a field.
                     Dim num_sequenza() As Integer = {4, 5, 6}
-                    Dim spieg_scrivi = t6_t
-                    Dim rispondi_t_6() As String = {"", "", ""}
+                    Dim caselle = t6_t
+                    Dim finali() As String = {"", "", ""}
                     Dim char_max() As Integer = {3, 3, 3}
-                    attiva_scrivi.att_scrivi_tab_mezzo_t_6(n_campi, num_sequenza, spieg_scrivi, rispondi_t_6, char_max, True)
+                    attiva_scrivi.att_scrivi_tab_mezzo_t_6(n_campi, num_sequenza, caselle, finali, char_max, True)
                 End If
             ElseIf sotto_es > 1 Then
                 ' On later sub-steps the fields are not rebuilt; the call is made with all
@@ -61,8 +61,8 @@ Friend Module ExerciseRunner9
             If sotto_es = 1 Then
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     Dim testo_es As String = "Quanta parte dell'unità è colorata in ognuna di queste strisce? Fra le 3 risposte scritte sotto ad ogni striscia indica quella giusta con un clic."
-                    Dim risposta As String = ""
-                    prep_cons.p_cons8(testo_es, 110, 16, 12, 1, True, risposta, 1)
+                    Dim spiegazione As String = ""
+                    prep_cons.p_cons8(testo_es, 110, 16, 12, 1, True, spiegazione, 1)
                     Dim x_min As Integer = 1
                     Dim y_min As Integer = 115
 
@@ -117,8 +117,8 @@ Friend Module ExerciseRunner9
             If sotto_es = 1 Then
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     Dim testo_es As String = "Osserva queste strisce delle quali sono colorate solo due parti. Leggi le scritte sotto le prime 3 strisce e completa le altre con la parola che manca. Dopo aver inserito la parola premere 'Invio'"
-                    Dim risposta As String = ""
-                    prep_cons.p_cons8(testo_es, 100, 14, 12, 0, True, risposta, 1)
+                    Dim spiegazione As String = ""
+                    prep_cons.p_cons8(testo_es, 100, 14, 12, 0, True, spiegazione, 1)
                     Dim x_min As Integer = 1
                     Dim y_min As Integer = 115
                     Dim x_gen As Integer = 6
@@ -131,17 +131,17 @@ Friend Module ExerciseRunner9
                     Dim col_colorato As Color = Color.Magenta
                     prep_fraz.p_strisce_fraz(x_min, y_min, x_gen, lato_y, lato_x, lato_orizz, num_divis, num_colorate, col_trasp, col_colorato)
 
-                    Dim terzi As String = "La striscia è divisa in 3 parti e 2 sono colorate, quindi è colorata per 2 terzi."
-                    Dim quarti As String = "La striscia è divisa in 4 parti e 2 sono colorate, quindi è colorata per 2 quarti."
-                    Dim quinti As String = "La striscia è divisa in 5 parti e 2 sono colorate, quindi è colorata per 2 quinti."
-                    Dim sesti As String = "La striscia è divisa in 4 parti e 2 sono colorate, quindi è colorata per 2 ..."
-                    Dim settimi As String = "La striscia è divisa in 5 parti e 2 sono colorate, quindi è colorata per 2 ..."
-                    Dim ottavi As String = "La striscia è divisa in 6 parti e 2 sono colorate, quindi è colorata per 2 ..."
+                    Dim frase1 As String = "La striscia è divisa in 3 parti e 2 sono colorate, quindi è colorata per 2 terzi."
+                    Dim frase2 As String = "La striscia è divisa in 4 parti e 2 sono colorate, quindi è colorata per 2 quarti."
+                    Dim frase3 As String = "La striscia è divisa in 5 parti e 2 sono colorate, quindi è colorata per 2 quinti."
+                    Dim frase4 As String = "La striscia è divisa in 4 parti e 2 sono colorate, quindi è colorata per 2 ..."
+                    Dim frase5 As String = "La striscia è divisa in 5 parti e 2 sono colorate, quindi è colorata per 2 ..."
+                    Dim frase6 As String = "La striscia è divisa in 6 parti e 2 sono colorate, quindi è colorata per 2 ..."
                     Dim minimo_larghezza() As Integer = {558}
                     Dim minimo_altezza() As Integer = {25}
                     Dim cx = calc_posx(1, 68, 6, 1)
                     Dim cy = calc_posy(160, 80, 6, 1)
-                    Dim testi() = {terzi, quarti, quinti, sesti, settimi, ottavi}
+                    Dim testi() = {frase1, frase2, frase3, frase4, frase5, frase6}
                     Dim font() As Font = {New Font("arial", 10 * rsh, FontStyle.Bold)}
                     Dim colS() As Color = {Color.Yellow}
                     Dim ColSfondo() As Color = {Color.Black}
@@ -151,10 +151,10 @@ Friend Module ExerciseRunner9
                     ' words are quarti, quinti and sesti.
                     Dim n_campi() As String = {"quarti", "quinti", "sesti"}
                     Dim num_sequenza() As Integer = {4, 5, 6}
-                    Dim spieg_scrivi = t6_t
-                    Dim rispondi_t_6() As String = {"", "", ""}
+                    Dim caselle = t6_t
+                    Dim finali() As String = {"", "", ""}
                     Dim char_max() As Integer = {3, 3, 3}
-                    attiva_scrivi.att_scrivi_tab_mezzo_t_6(n_campi, num_sequenza, spieg_scrivi, rispondi_t_6, char_max, True)
+                    attiva_scrivi.att_scrivi_tab_mezzo_t_6(n_campi, num_sequenza, caselle, finali, char_max, True)
 
                 End If
             ElseIf sotto_es > 1 Then
@@ -167,8 +167,8 @@ Friend Module ExerciseRunner9
             If sotto_es = 1 Then
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     Dim testo_es As String = "Quanta parte dell'unità è colorata in ognuna di queste strisce? Fra le 3 risposte scritte sotto ad ogni striscia indica quella giusta con un clic."
-                    Dim risposta As String = ""
-                    prep_cons.p_cons8(testo_es, 110, 16, 12, 1, True, risposta, 1)
+                    Dim spiegazione As String = ""
+                    prep_cons.p_cons8(testo_es, 110, 16, 12, 1, True, spiegazione, 1)
                     Dim x_min As Integer = 1
                     Dim y_min As Integer = 115
                     Dim x_gen As Integer = 6
@@ -238,8 +238,8 @@ Friend Module ExerciseRunner9
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
                     Dim testo_es As String = "Osserva queste strisce e scrivi nei cartellini a fianco quanta parte di striscia è colorata (il primo cartellino è già stato completato come esempio)."
-                    Dim risposta = prep_testo.spieg_scrivi_tab_mezzo_t_6
-                    prep_cons.p_cons8(testo_es, 110, 14, 12, 1, True, risposta, 1)
+                    Dim spiegazione = prep_testo.spieg_scrivi_tab_mezzo_t_6
+                    prep_cons.p_cons8(testo_es, 110, 14, 12, 1, True, spiegazione, 1)
                     Dim x_min As Integer = 1
                     Dim y_min As Integer = 115
                     Dim x_gen As Integer = 6
@@ -253,17 +253,17 @@ Friend Module ExerciseRunner9
                     Dim col_trasp As Color = Color.White
                     Dim col_colorato As Color = Color.Magenta
                     prep_fraz.p_strisce_fraz(x_min, y_min, x_gen, lato_y, lato_x, lato_orizz, num_divis, num_colorate, col_trasp, col_colorato)
-                    Dim terzi As String = "2 terzi"
-                    Dim quarti As String = ""
-                    Dim quinti As String = ""
-                    Dim sesti As String = ""
-                    Dim settimi As String = ""
-                    Dim ottavi As String = ""
+                    Dim frase1 As String = "2 terzi"
+                    Dim frase2 As String = ""
+                    Dim frase3 As String = ""
+                    Dim frase4 As String = ""
+                    Dim frase5 As String = ""
+                    Dim frase6 As String = ""
                     Dim minimo_larghezza() As Integer = {143}
                     Dim minimo_altezza() As Integer = {30}
                     Dim cx = calc_posx(410, 68, 6, 1)
                     Dim cy = calc_posy(123, 80, 6, 1)
-                    Dim testi() = {terzi, quarti, quinti, sesti, settimi, ottavi}
+                    Dim testi() = {frase1, frase2, frase3, frase4, frase5, frase6}
                     Dim font() As Font = {New Font("arial", 12 * rsh, FontStyle.Bold)}
                     Dim colS() As Color = {Color.Yellow}
                     Dim ColSfondo() As Color = {Color.Black}
@@ -272,12 +272,12 @@ Friend Module ExerciseRunner9
                     'attivazione cartellini che devono essere scritti
                     Dim n_campi() As String = {"3 quarti", "2 quinti", "4 sesti", "1 terzo", "4 quarti"}
                     Dim num_sequenza() As Integer = {2, 3, 4, 5, 6}
-                    Dim spieg_scrivi = t5_t
-                    Dim rispondi_t_6() As String = {"", "", "", "", ""}
+                    Dim caselle = t5_t
+                    Dim finali() As String = {"", "", "", "", ""}
                     ' The array has five elements, all zero, one for each entry of n_campi.
                     ' Exercises 1 and 3 pass 3 instead.
                     Dim char_max(4) As Integer
-                    attiva_scrivi.att_scrivi_tab_mezzo_t_6(n_campi, num_sequenza, spieg_scrivi, rispondi_t_6, char_max, True)
+                    attiva_scrivi.att_scrivi_tab_mezzo_t_6(n_campi, num_sequenza, caselle, finali, char_max, True)
                 End If
             ElseIf sotto_es > 1 Then
                 attiva_scrivi.att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
@@ -290,8 +290,8 @@ Friend Module ExerciseRunner9
                 If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
                     Dim testo_es As String = "Osserva queste strisce e scrivi nei cartellini a fianco quanta parte di striscia è colorata (il primo cartellino è già stato completato come esempio)."
-                    Dim risposta = prep_testo.spieg_scrivi_tab_mezzo_t_6
-                    prep_cons.p_cons8(testo_es, 110, 14, 12, 1, True, risposta, 1)
+                    Dim spiegazione = prep_testo.spieg_scrivi_tab_mezzo_t_6
+                    prep_cons.p_cons8(testo_es, 110, 14, 12, 1, True, spiegazione, 1)
                     Dim x_min As Integer = 1
                     Dim y_min As Integer = 115
                     Dim x_gen As Integer = 6
@@ -303,19 +303,17 @@ Friend Module ExerciseRunner9
                     Dim col_trasp As Color = Color.White
                     Dim col_colorato As Color = Color.Magenta
                     prep_fraz.p_strisce_fraz(x_min, y_min, x_gen, lato_y, lato_x, lato_orizz, num_divis, num_colorate, col_trasp, col_colorato)
-                    Dim terzi As String = "3 decimi"
-                    Dim quarti As String = ""
-                    Dim quinti As String = ""
-                    Dim sesti As String = ""
-                    Dim settimi As String = ""
-                    Dim ottavi As String = ""
+                    Dim frase1 As String = "3 decimi"
+                    Dim frase2 As String = ""
+                    Dim frase3 As String = ""
+                    Dim frase4 As String = ""
+                    Dim frase5 As String = ""
+                    Dim frase6 As String = ""
                     Dim minimo_larghezza() As Integer = {143}
                     Dim minimo_altezza() As Integer = {30}
                     Dim cx = calc_posx(410, 68, 6, 1)
                     Dim cy = calc_posy(123, 80, 6, 1)
-                    ' The variable names do not describe the content; position in testi
-                    ' decides which strip each label belongs to.
-                    Dim testi() = {terzi, quarti, quinti, sesti, settimi, ottavi}
+                    Dim testi() = {frase1, frase2, frase3, frase4, frase5, frase6}
                     Dim font() As Font = {New Font("arial", 12 * rsh, FontStyle.Bold)}
                     Dim colS() As Color = {Color.Yellow}
                     Dim ColSfondo() As Color = {Color.Black}
@@ -324,10 +322,10 @@ Friend Module ExerciseRunner9
                     'attivazione cartellini che devono essere scritti
                     Dim n_campi() As String = {"7 ottavi", "4 decimi", "4 settimi", "6 decimi", "3 quarti"}
                     Dim num_sequenza() As Integer = {2, 3, 4, 5, 6}
-                    Dim spieg_scrivi = t5_t
-                    Dim rispondi_t_6() As String = {"", "", "", "", ""}
+                    Dim caselle = t5_t
+                    Dim finali() As String = {"", "", "", "", ""}
                     Dim char_max(4) As Integer
-                    attiva_scrivi.att_scrivi_tab_mezzo_t_6(n_campi, num_sequenza, spieg_scrivi, rispondi_t_6, char_max, True)
+                    attiva_scrivi.att_scrivi_tab_mezzo_t_6(n_campi, num_sequenza, caselle, finali, char_max, True)
                 End If
             ElseIf sotto_es > 1 Then
                 attiva_scrivi.att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)

@@ -195,20 +195,20 @@ Module Exercises
                             pt(1).BringToFront()
 
                             ' scrivi quantità
-                            Dim rip, las, st, coo, cf, val_s, grdstr
+                            Dim rip, las, altezze, coo, cf, val_s, grdstr
                             rip = {2}
                             las = {1}
                             coo = {Color.Black}
                             val_s = {New Font("arial", 18 * rsh, FontStyle.Bold)}
                             grdstr = {70, 70}
-                            st = {40}
+                            altezze = {40}
                             ' This gives 1 x 2 positions, one for each of the two entries in
                             ' stringa and grdstr.
                             Dim dx = calc_posx(300, 70, 1, 2)
                             Dim sx = calc_posy(550, 38, 1, 2)
                             cf = {Color.White}
                             Dim stringa() As String = {"", "litri"}
-                            p_l(st, grdstr, stringa, dx, sx, cf, val_s, rip, las, coo)
+                            p_l(altezze, grdstr, stringa, dx, sx, cf, val_s, rip, las, coo)
 
                             ' travaso
                             att_travaso2({1}, True, 100)
