@@ -104,7 +104,7 @@ Module FlowchartExercises
                         Call att_spost_l1({6, 7, 8, 9, 10})
                     Case Is = 4
                         If memorizza(, , , , , , , , , , , True) = "ok" Then
-                            Dim errati, d, r, c, err1
+                            Dim d, r, c, giusti
                             ' Entry a-1 gives the jumbled label that belongs in empty slot a,
                             ' offset by d. For example, slot 1 expects 3+5=8, which is "Inizio" in
                             ' the second label list, and slot 3 expects 1+5=6, "Si lava i denti".
@@ -113,8 +113,7 @@ Module FlowchartExercises
                             d = UBound(nuovo) + 1
                             r = 15
                             c = 50
-                            errati = 0
-                            err1 = False
+                            giusti = 0
                             For a = 1 To 5
                                 ' A sentence counts as placed only if it lies strictly within 15
                                 ' pixels vertically and 50 horizontally of its slot. It is judged
@@ -126,23 +125,22 @@ Module FlowchartExercises
                                     ' retry.
                                     l1_t(nuovo(a - 1) + d).Top = l1_t(a).Top
                                     l1_t(nuovo(a - 1) + d).Left = l1_t(a).Left
-                                    ' err1 starts as False, which converts to 0 when added to, so
-                                    ' after the loop it holds the number of correctly placed
+                                    ' After the loop giusti holds the number of correctly placed
                                     ' sentences, from 0 to 5.
-                                    err1 = err1 + 1
+                                    giusti = giusti + 1
                                 End If
                             Next
 
                             ' A single misplaced sentence fails the whole chart. Setting sotto_es
                             ' back to 2 returns the exercise to the dragging step, which only
                             ' re-arms dragging.
-                            If err1 <> UBound(nuovo) + 1 Then
+                            If giusti <> UBound(nuovo) + 1 Then
                                 Call errore()
                                 sotto_es = 2
                             End If
                             ' Every sentence matched, so the exercise moves on to step 5, where
                             ' fine() closes it.
-                            If err1 = UBound(nuovo) + 1 Then
+                            If giusti = UBound(nuovo) + 1 Then
                                 Call p_inizio(5, True)
                             End If
                         End If
@@ -250,30 +248,29 @@ Module FlowchartExercises
                         Call att_spost_l1({7, 8, 9, 10, 11, 12})
                     Case Is = 4
                         If memorizza(, , , , , , , , , , , True) = "ok" Then
-                            Dim errati, d, r, c, err1
+                            Dim d, r, c, giusti
                             ' Same mapping with d=6. Slot 1 expects 4+6=10 ("Inizio"), slot 4
                             ' expects 6+6=12 ("Si parla") and slot 6 expects 2+6=8 ("Fine").
                             Dim nuovo As Object = {4, 3, 1, 6, 5, 2}
                             d = UBound(nuovo) + 1
                             r = 15
                             c = 50
-                            errati = 0
-                            err1 = False
+                            giusti = 0
                             For a = 1 To UBound(nuovo) + 1
                                 ' Same tolerance test as the first drag exercise: strictly under
                                 ' 15 pixels vertically and 50 horizontally from the expected slot.
                                 If Math.Abs(l1_t(a).Top - l1_t(nuovo(a - 1) + d).Top) < r And Math.Abs(l1_t(a).Left - l1_t(nuovo(a - 1) + d).Left) < c Then
                                     l1_t(nuovo(a - 1) + d).Top = l1_t(a).Top
                                     l1_t(nuovo(a - 1) + d).Left = l1_t(a).Left
-                                    err1 = err1 + 1
+                                    giusti = giusti + 1
                                 End If
                             Next
 
-                            If err1 <> UBound(nuovo) + 1 Then
+                            If giusti <> UBound(nuovo) + 1 Then
                                 Call errore()
                                 sotto_es = 2
                             End If
-                            If err1 = UBound(nuovo) + 1 Then
+                            If giusti = UBound(nuovo) + 1 Then
                                 Call p_inizio(5, True)
                             End If
                         End If
