@@ -95,7 +95,7 @@ Module ExerciseModule2
                         ' memorizza is called twice, with the flag in two different argument
                         ' positions. Only risp decides whether the panel is drawn.
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         ' The panel and the expression are drawn only when memorizza returns
                         ' "inizio". Any other value leaves the screen unchanged on this entry.
                         If risp = "inizio" Then
@@ -187,7 +187,7 @@ Module ExerciseModule2
                 Select Case sotto_es
                     Case Is = 1
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If risp = "inizio" Then
                             Dim dox1 = "Esegui questa ESPRESSIONE seguendo le istruzioni che appariranno su questo pannello. Premi'Invio' per incominciare."
                             Dim dox03 = ""
@@ -276,7 +276,7 @@ Module ExerciseModule2
                 Select Case sotto_es
                     Case Is = 1
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If risp = "inizio" Then
                             ' This set is solved by the pupil alone, with no numbered steps, which
                             ' is why eserc(3) is 1.
@@ -310,7 +310,7 @@ Module ExerciseModule2
                 Select Case sotto_es
                     Case Is = 1
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If risp = "inizio" Then
                             ' The parenthesis steps differ from the first two examples: the part
                             ' outside the parentheses is rewritten first, then the bracketed
@@ -397,7 +397,7 @@ Module ExerciseModule2
                 Select Case sotto_es
                     Case Is = 1
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If risp = "inizio" Then
                             Dim dox1 = "esegui questa espressione. segui passo a passo le istruzioni che appariranno su questo pannello. premi 'invio' per cominciare."
                             Dim dox03 = ""
@@ -482,7 +482,7 @@ Module ExerciseModule2
                 Select Case sotto_es
                     Case Is = 1
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If risp = "inizio" Then
                             Dim dox1 = "Esegui queste espressioni da solo ricordando di riscrivere la prima parte dell'espressione, poi mettere il risultato dell'operazione che si trova tra le parentesi e infine mettere il risultato finale (la prima espressione è già svolta come esempio)."
                             Dim dox03 = spieg_scrivi_tab_t_3 'impostare 1 e spiegazione. Ricorda:1. spiegazione, 2. testo normale, 3. testo UCASE.
@@ -508,7 +508,7 @@ Module ExerciseModule2
                 Select Case sotto_es
                     Case Is = 1
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If risp = "inizio" Then
                             Dim dox1 = "Questa è un'espressione con due parentesi. Prima si devono svolgere le operazioni che stanno dentro le parentesi e poi si esegue quella che rimane. Esegui passo a passo questa espressione seguendo le istruzioni che appariranno su questo pannello. Premi 'Invio' per cominciare."
                             Dim dox03 = ""
@@ -596,7 +596,7 @@ Module ExerciseModule2
                 Select Case sotto_es
                     Case Is = 1
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If risp = "inizio" Then
                             Dim dox1 = "Esegui questa espressione con due parentesi. Segui passo a passo le istruzioni che appariranno su questo pannello. Premi 'Invio' per cominciare."
                             Dim dox03 = ""
@@ -679,7 +679,7 @@ Module ExerciseModule2
                 Select Case sotto_es
                     Case Is = 1
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If risp = "inizio" Then
                             Dim dox1 = "Esegui queste espressioni da solo ricordando di risolvere prima le operazioni dentro le parentesi e poi quella che rimane (la prima espressione è già svolta come esempio)."
                             Dim dox03 = spieg_scrivi_tab_t_3 'impostare 1 e spiegazione. Ricorda:1. spiegazione, 2. testo normale, 3. testo UCASE.
@@ -702,7 +702,7 @@ Module ExerciseModule2
                 Select Case sotto_es
                     Case Is = 1
                         Dim risp = memorizza(, , , , , , , , , , , True)
-                        Dim risp2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If risp = "inizio" Then
                             Dim dox1 = "Esegui questi vari tipi di espressione ricordando le regole esposte precedentemente."
                             Dim dox03 = spieg_scrivi_tab_t_3 'impostare 1 e spiegazione. Ricorda:1. spiegazione, 2. testo normale, 3. testo UCASE.

@@ -9,7 +9,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
                         Dim uno = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        Dim quattordici = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If uno = "inizio" Then
                             p_cons8("La bottiglia ha la capacità di un litro. Versa il contenuto dei bicchieri nella bottiglia facendo clic sui bicchieri.", 100, 14, 12, 0, True, "", 3)
                             p_recip1_bott(90, 330, 50, 3, Color.Black)
@@ -46,7 +46,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
                         Dim uno = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        Dim quattordici = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If uno = "inizio" Then
                             p_cons8("Ricordando che un litro è uguale a 10 decilitri completa le seguenti equivalenze. (La prima è già risolta.)", 90, 16, 12, 8, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim int1 As Object = "1  l   equivale  a 10 dl"
@@ -94,7 +94,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
                         Dim uno = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        Dim quattordici = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If uno = "inizio" Then
                             p_cons8("Riempi la bottiglia facendo clic sulla provetta (il cartellino bianco indica quanti centilitri contiene la bottiglia in un certo istante).", 100, 14, 12, 8, True, "Facendo un solo clic sulla provetta che contiene un centilitro di liquido il recipiente si riempie automaticamente indicando nel cartellino la quantità di liquido presente in quel determinato istante.", 3)
                             p_recip1_bott(90, 330, 50, 3, Color.Black)
@@ -133,7 +133,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
                         Dim uno = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        Dim quattordici = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If uno = "inizio" Then
                             p_cons8("Ricordando che un litro è uguale a 100 centilitri completa le seguenti equivalenze. (La prima è già risolta.)", 90, 16, 12, 8, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim int1 As Object = "1  l   equivale  a 100 cl"
@@ -174,7 +174,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
                         Dim uno = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        Dim quattordici = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If uno = "inizio" Then
                             p_cons8("Questa provetta contiene un millilitro di liquido pari a due o tre gocce. Riempi la bottiglia facendo clic sulla provetta (il cartellino bianco indica quanti millilitri contiene la bottiglia in un certo istante).", 100, 14, 12, 8, True, "Facendo un solo clic sulla provetta che contiene un millilitro di liquido il recipiente si riempie automaticamente indicando nel cartellino la quantità di liquido presente in quel determinato istante.", 3)
                             p_recip1_bott(90, 330, 50, 3, Color.Black)
@@ -211,7 +211,7 @@ Module ExerciseModule3
                 Select Case sotto_es
                     Case 1
                         Dim uno = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        Dim quattordici = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If uno = "inizio" Then
                             p_cons8("Ricordando che un litro è uguale a 1000 millilitri completa le seguenti equivalenze. (La prima è già risolta.)", 90, 16, 12, 8, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 1)
                             Dim int1 As Object = "1  l   equivale  a 1000 ml"

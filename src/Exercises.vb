@@ -10,9 +10,9 @@ Module Exercises
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim tx, q_r, sap As Object
+                        Dim tx, sap As Object
                         tx = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        q_r = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         ' The page is built only when memorizza, called with True in the twelfth
                         ' argument, returns "inizio". Any other value does nothing on this call.
                         If tx = "inizio" Then
@@ -89,9 +89,9 @@ Module Exercises
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim tx, lem_c As Object
+                        Dim tx As Object
                         tx = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        lem_c = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If tx = "inizio" Then
                             Dim s As Object
                             s = "Ricordando che un decalitro è uguale a 10 litri completa le seguenti equivalenze. (La prima è già risolta.)"
@@ -174,9 +174,9 @@ Module Exercises
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim tx, lem_c As Object
+                        Dim tx As Object
                         tx = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        lem_c = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If tx = "inizio" Then
                             Dim s, s2 As Object
                             s = "Riempi questo grande recipiente facendo clic sulla bottiglia (il cartellino bianco indica quanti litri contiene il recipiente in un certo istante)."
@@ -266,9 +266,9 @@ Module Exercises
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim tx, lem_c As Object
+                        Dim tx As Object
                         tx = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        lem_c = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
                         If tx = "inizio" Then
                             Dim s, ls As Object
                             s = "Ricordando che un ettolitro è uguale a 100 litri completa le seguenti equivalenze. (La prima è già risolta.)"

@@ -11,7 +11,7 @@ Module MeasureExercises
             Select Case sotto_es
                 Case 1
                     Dim a1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                    Dim a2 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                    memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                     ' The exercise screen is built only when memorizza returns "inizio".
                     If a1 = "inizio" Then
                         p_cons8("Metti in ordine questi simboli delle unità di misura dal più piccolo al più grande.", 95, 18, 12, 9, True, spieg_ass_im, 3)
@@ -33,7 +33,7 @@ Module MeasureExercises
             Select Case sotto_es
                 Case 1
                     Dim a1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                    Dim a2 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                    memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                     If a1 = "inizio" Then
                         p_cons8("Metti in ordine queste unità di misura dalla più piccola alla più grande.", 95, 18, 12, 9, True, spieg_ass_im, 3)
                         p_ass_vert_l2_12(130, 130, 50, 100, 40, 220, 80, 24, {"1", "2", "3", "4", "5", "6"}, {"dl", "ml", "l", "hl", "cl", "dal"}, {Color.Yellow}, {Color.GreenYellow, Color.GreenYellow, Color.Magenta, Color.Green, Color.GreenYellow, Color.Green})
@@ -51,7 +51,7 @@ Module MeasureExercises
             Select Case sotto_es
                 Case 1
                     Dim a1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                    Dim a2 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                    memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
                     If a1 = "inizio" Then
                         p_cons8("Per ognuno di questi recipienti scegli l'unità di misura che più si avvicina alla loro capacità.", 95, 18, 12, 9, True, spieg_ass_im, 3)
                         p_ass_vert_l2_12(50, 130, 300, 80, 40, 400, 80, 20, {"siringa", "bicchiere", "tappo del dentifricio", "bottiglia", "tanica", "damigiana"}, {"1 dal", "1 dl", "1 ml", "1 l", "1 hl", "1 cl"}, {Color.Yellow}, {Color.GreenYellow, Color.GreenYellow, Color.Magenta, Color.Green, Color.GreenYellow, Color.Green})

@@ -13,11 +13,11 @@ Module MultiplicationTutorial
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim st1, st2
+                        Dim st1
                         ' The text and operation are built only when memorizza returns "inizio".
                         ' Any other result leaves this branch doing nothing.
                         st1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                        st2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If st1 = "inizio" Then
                             scarica_es()
                             Dim t1$ = "Questa moltiplicazione ha il riporto delle decine. Eseguila sul quadrettato seguendo passo a passo le istruzioni che appariranno su questo pannello. Premi 'Invio' o il pulsante 'Continua' per incominciare."
@@ -75,9 +75,9 @@ Module MultiplicationTutorial
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim st1, st2
+                        Dim st1
                         st1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                        st2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If st1 = "inizio" Then
                             scarica_es()
                             Dim t1$ = "Esegui questa moltiplicazione seguendo passo a passo le istruzioni che appariranno su questo pannello. Premi 'Invio' per incominciare."
@@ -127,9 +127,9 @@ Module MultiplicationTutorial
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim st1, st2
+                        Dim st1
                         st1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                        st2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If st1 = "inizio" Then
                             scarica_es()
                             Dim t1$ = "Esegui la moltiplicazione seguendo le istruzioni. Premi 'Invio' per incominciare."
@@ -174,9 +174,9 @@ Module MultiplicationTutorial
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim st1, st2
+                        Dim st1
                         st1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                        st2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If st1 = "inizio" Then
                             scarica_es()
                             Dim t1$ = "Esegui questa moltiplicazione seguendo passo a passo le istruzioni che appariranno su questo pannello. Premi 'Invio' per incominciare."
@@ -222,9 +222,9 @@ Module MultiplicationTutorial
             Case 1, 2, 3, 4
                 Select Case sotto_es
                     Case 1
-                        Dim st1, st2
+                        Dim st1
                         st1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                        st2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If st1 = "inizio" Then
                             scarica_es()
                             Dim t1$
@@ -281,9 +281,9 @@ Module MultiplicationTutorial
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim st1, st2
+                        Dim st1
                         st1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                        st2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If st1 = "inizio" Then
                             scarica_es()
                             Dim t1$ = "Esegui questa moltiplicazione senza scrivere il riporto ma memorizzandolo. Segui passo a passo le istruzioni che appariranno su questo pannello. Premi 'Invio' per incominciare."
@@ -332,9 +332,9 @@ Module MultiplicationTutorial
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Dim st1, st2
+                        Dim st1
                         st1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                        st2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If st1 = "inizio" Then
                             scarica_es()
                             Dim t1$ = "Esegui questa moltiplicazione memorizzando il riporto. Segui le istruzioni. Premi 'Invio'per incominciare."
@@ -380,9 +380,9 @@ Module MultiplicationTutorial
             Case 1, 2, 3, 4
                 Select Case sotto_es
                     Case 1
-                        Dim st1, st2
+                        Dim st1
                         st1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                        st2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If st1 = "inizio" Then
                             scarica_es()
                             Dim t1$
@@ -435,9 +435,9 @@ Module MultiplicationTutorial
             Case 1, 2, 3, 4, 5, 6, 7, 8
                 Select Case sotto_es
                     Case 1
-                        Dim st1, st2
+                        Dim st1
                         st1 = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
-                        st2 = memorizza(, , , , , , , , , , , , , True)
+                        memorizza(, , , , , , , , , , , , , True)
                         If st1 = "inizio" Then
                             scarica_es()
                             Dim t1$
