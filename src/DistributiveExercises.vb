@@ -176,11 +176,10 @@ Module DistributiveExercises
                             ' digits start, so "0", "1", "2" go to columns 10, 9, 8 and row 4
                             ' reads 210 = 35x6, written from the units leftward.
                             Dim vet = {"3", "5", "x", "6", "=", "0", "1", "2"}
-                            Dim n As Object = {3, 4, 5, 4, 5, 4, 3, 2}
+                            Dim n = {3, 4, 5, 4, 5, 4, 3, 2}
                             For a = 0 To UBound(n)
                                 ' Shifts this operation six columns right of the first one
-                                ' (columns 3 to 5 become 9 to 11). n is Object, so n(a) is
-                                ' late-bound and compiles only with Option Strict Off.
+                                ' (columns 3 to 5 become 9 to 11).
                                 n(a) = n(a) + 6
                             Next
                             att_operaz(vet, n, {2, 2, 2, 3, 3, 4, 4, 4}, {5}, {testo}, {0}, 18, 5, 0)
@@ -196,7 +195,7 @@ Module DistributiveExercises
                              100, 14, 12, 1, True, spieg_operaz, 1)
                             Dim testo As Object = "Scrivi il risultato"
                             Dim vet = {"7", "0", "0", "+", "2", "1", "0", "=", "0", "1", "9"}
-                            Dim n As Object = {2, 3, 4, 5, 2, 3, 4, 5, 4, 3, 2}
+                            Dim n = {2, 3, 4, 5, 2, 3, 4, 5, 4, 3, 2}
                             For a = 0 To UBound(n)
                                 ' Twelve columns right puts the sum in columns 14 to 17. The
                                 ' result starts at index 8, so row 4 reads 9, 1, 0 from column 14:
@@ -264,7 +263,7 @@ Module DistributiveExercises
                              100, 14, 12, 1, True, spieg_operaz, 1)
                             Dim testo As Object = "Scrivi il risultato"
                             Dim vet = {"2", "8", "x", "4", "=", "2", "1", "1"}
-                            Dim n As Object = {3, 4, 5, 4, 5, 4, 3, 2}
+                            Dim n = {3, 4, 5, 4, 5, 4, 3, 2}
                             For a = 0 To UBound(n)
                                 n(a) = n(a) + 6
                             Next
@@ -283,7 +282,7 @@ Module DistributiveExercises
                              100, 14, 12, 1, True, spieg_operaz, 1)
                             Dim testo As Object = "Scrivi il risultato"
                             Dim vet = {"5", "6", "0", "+", "1", "1", "2", "=", "2", "7", "6"}
-                            Dim n As Object = {2, 3, 4, 5, 2, 3, 4, 5, 4, 3, 2}
+                            Dim n = {2, 3, 4, 5, 2, 3, 4, 5, 4, 3, 2}
                             For a = 0 To UBound(n)
                                 n(a) = n(a) + 12
                             Next

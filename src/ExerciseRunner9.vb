@@ -207,7 +207,7 @@ Friend Module ExerciseRunner9
                     ' The repeated labels (due_terzi2, due_quinti2, tre_quarti2) are separate
                     ' variables because the same wording appears in two different groups of
                     ' three.
-                    Dim testi() As Object = {
+                    Dim testi() As String = {
                         due_quinti, uno_quinto, cinque_mezzi,
                         due_quarti, tre_quarti, uno_quarto,
                         due_terzi, tre_mezzi, uno_mezzo,

@@ -109,7 +109,7 @@ Module FlowchartExercises
                             ' offset by d. For example, slot 1 expects 3+5=8, which is "Inizio" in
                             ' the second label list, and slot 3 expects 1+5=6, "Si lava i denti".
                             ' If either list is reordered, this array must change with it.
-                            Dim nuovo As Object = {3, 2, 1, 5, 4}
+                            Dim nuovo = {3, 2, 1, 5, 4}
                             d = UBound(nuovo) + 1
                             r = 15
                             c = 50
@@ -251,7 +251,7 @@ Module FlowchartExercises
                             Dim d, r, c, giusti
                             ' Same mapping with d=6. Slot 1 expects 4+6=10 ("Inizio"), slot 4
                             ' expects 6+6=12 ("Si parla") and slot 6 expects 2+6=8 ("Fine").
-                            Dim nuovo As Object = {4, 3, 1, 6, 5, 2}
+                            Dim nuovo = {4, 3, 1, 6, 5, 2}
                             d = UBound(nuovo) + 1
                             r = 15
                             c = 50
